@@ -18,7 +18,7 @@ Module MdUndoRedo
     ''' must follow with the same arguments, since both write into the folder of the current
     ''' UndoCtr.
     ''' </summary>
-    Public Sub PreUndoDataSaveSub(tarIdx As Integer, ymd1 As Date, ymd2 As Date)
+    Public Sub PreUndoDataSaveSub(tarIdx As Integer, Optional ymd1 As Date = Nothing, Optional ymd2 As Date = Nothing)
         If Not Directory.Exists(MyPlanPath) Then Exit Sub
 
         If Not Directory.Exists(UndoFolder) Then Directory.CreateDirectory(UndoFolder)
@@ -43,7 +43,7 @@ Module MdUndoRedo
     ''' <summary>
     ''' Saves the state after the edit beside the "pre" copies; UndoCtr is not advanced here.
     ''' </summary>
-    Public Sub UndoDataSaveSub(tarIdx As Integer, ymd1 As Date, ymd2 As Date)
+    Public Sub UndoDataSaveSub(tarIdx As Integer, Optional ymd1 As Date = Nothing, Optional ymd2 As Date = Nothing)
         If Not Directory.Exists(MyPlanPath) Then Exit Sub
 
         DataSaveEngineSub(tarIdx, "res", ymd1, ymd2)

@@ -181,7 +181,7 @@ Module Mdセルへの直接入力
                 frmCalendar.tsSort3.Enabled = tf
                 If TBox Is Md日時未定Schedule.TextBox2 Then
                     For i As Integer = 0 To frmCalendar.DGView1.GetUpperBound(0)
-                        frmCalendar.DGView1.Item(i).Enabled = tf
+                        frmCalendar.DGView1(i).Enabled = tf
                     Next
                 Else
                     Md日時未定Schedule.TodoDGView.Enabled = tf
@@ -195,7 +195,7 @@ Module Mdセルへの直接入力
                 frmNoteView.tsSort3.Enabled = tf
                 If TBox Is Md日時未定Schedule.TextBox2 Then
                     For i As Integer = 0 To frmNoteView.DGView1.GetUpperBound(0)
-                        frmNoteView.DGView1.Item(i).Enabled = tf
+                        frmNoteView.DGView1(i).Enabled = tf
                     Next
                 Else
                     Md日時未定Schedule.TodoDGView.Enabled = tf
@@ -212,14 +212,14 @@ Module Mdセルへの直接入力
                     frmTimeView.DataGridView1.Enabled = tf
                     ' The time view walks timeviewCols columns instead of the array's upper bound.
                     For i As Integer = 0 To timeviewCols - 1
-                        frmTimeView.DGView1.Item(i).Enabled = tf
+                        frmTimeView.DGView1(i).Enabled = tf
                     Next
                 ElseIf TBox Is frmTimeView.TextBox3 Then
                     frmTimeView.DataGridView1.Enabled = tf
                     Md日時未定Schedule.TodoDGView.Enabled = tf
                 Else
                     For i As Integer = 0 To timeviewCols - 1
-                        frmTimeView.DGView1.Item(i).Enabled = tf
+                        frmTimeView.DGView1(i).Enabled = tf
                     Next
                     Md日時未定Schedule.TodoDGView.Enabled = tf
                 End If
@@ -240,7 +240,7 @@ Module Mdセルへの直接入力
                 frm2Days.tsSort3.Enabled = tf
                 If TBox Is Md日時未定Schedule.TextBox2 Then
                     For i As Integer = 0 To frm2Days.DGView1.GetUpperBound(0)
-                        frm2Days.DGView1.Item(i).Enabled = tf
+                        frm2Days.DGView1(i).Enabled = tf
                     Next
                 Else
                     Md日時未定Schedule.TodoDGView.Enabled = tf

@@ -115,6 +115,21 @@ Module Module1
 
     Public fmPopupIdx As Integer = 0
 
+    ' 日時未定ファイルの項目区切り
+    Public Const TB As String = vbTab
+    ' Excel の文字色 (BGR)
+    Public Const vbRed As Integer = &HFF
+    Public Const vbBlue As Integer = &HFF0000
+
+    ' ビュー (CurrentView の値)
+    Public Enum Vw
+        Calendar = 0
+        Note = 1
+        Time = 2
+        List = 3
+        doubleDays = 4
+    End Enum
+
     ''' <summary>
     ''' Loads every saved setting into the module fields, so it has to run before any screen reads
     ''' them. Each default applies only when the key is absent. A stored value that CBool or CInt

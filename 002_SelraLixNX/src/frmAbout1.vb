@@ -54,7 +54,7 @@ Public Class frmAbout1
 
     Private Sub RichTextBox1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs)
         Dim HtmlLinkClicked As New LorraRia.HtmlLinkClicked
-        HtmlLinkClicked.HtmlLinkClicked(e.LinkText)
+        HtmlLinkClicked.g(e.LinkText)
         HtmlLinkClicked = Nothing
     End Sub
 

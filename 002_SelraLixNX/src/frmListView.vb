@@ -612,7 +612,7 @@ Friend Class frmListView
         Select Case e.KeyChar
             Case ControlChars.Cr
                 Call doListViewEnterSub("enter")
-            Case ControlChars.Esc
+            Case ChrW(27)
                 Call doListViewEnterSub("cancel")
             Case ControlChars.Tab 'Tabを抑止する(TextBoxのシステムに任せると改行したような動きをしてしまう)
                 e.Handled = True

@@ -342,7 +342,7 @@ Friend Class frmNoteView
                 ' Otherwise the first shown day belongs to the month before the one the view
                 ' presents, so two months are added. Example: the first shown day is the 29th of
                 ' month M, so the target is the 1st of M+2.
-                ParaFirstDate2 = IIf(Day(yyyymmdd(0, 0)) = 1, 1, 2)
+                ParaFirstDate2 = IIf(DateAndTime.Day(yyyymmdd(0, 0)) = 1, 1, 2)
                 TmpDate = DateAdd(DateInterval.Month, ParaFirstDate2, yyyymmdd(0, 0))
                 ParaFirstDate1 = IIf(weekFlag = False, Weekday(CDate(TmpDate.ToString("yyyy/MM/") & "01"), FirstDayOfWeek.Sunday) - 1, IIf(Weekday(CDate(TmpDate.ToString("yyyy/MM/") & "01"), FirstDayOfWeek.Sunday) = 1, 6, Weekday(CDate(TmpDate.ToString("yyyy/MM/") & "01"), FirstDayOfWeek.Sunday) - 2))
                 nFirstDate = CDate(TmpDate.ToString("yyyy/MM/") & "01").AddDays(-ParaFirstDate1)

@@ -55,7 +55,7 @@ Public Class KokuminSyukujitsu
         k = yyyymmdd.Day
         ' Zero-padded, so July 24 becomes "07/24". Every string comparison below depends on this
         ' exact "MM/dd" form.
-        mmdd = Right("0" & Month(yyyymmdd), 2) & "/" & Right("0" & Day(yyyymmdd), 2)
+        mmdd = Right("0" & Month(yyyymmdd), 2) & "/" & Right("0" & DateAndTime.Day(yyyymmdd), 2)
 
         ' 【成人の日】毎年1月の第2月曜日
         '　　※1999年以前は、1月15日
