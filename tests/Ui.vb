@@ -1,0 +1,70 @@
+''' <summary>
+''' Answers the modal dialogs that a job opens: each step waits for an open form of the named type
+''' (MessageBoxForm for a message box) and acts on it, in order.
+''' </summary>
+Public Module Ui
+    Private ReadOnly steps As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
+    Private WithEvents tick As Timer
+    Public ReadOnly Seen As New List(Of String)
+
+    Public Sub Answer(formType As String, action As Action(Of Form))
+        steps.Enqueue(New KeyValuePair(Of String, Action(Of Form))(formType, action))
+        If tick Is Nothing Then
+            tick = New Timer With {.Interval = 50}
+        End If
+        tick.Start()
+    End Sub
+
+    ''' <summary>Clicks the button with this text (a message box's OK, Yes, No...).</summary>
+    Public Function Click(text As String) As Action(Of Form)
+        Return Sub(f) FindButton(f, text).PerformClick()
+    End Function
+
+    Public Function FindButton(c As Control, text As String) As Button
+        For Each ch As Control In c.Controls
+            If TypeOf ch Is Button AndAlso ch.Text.Replace("&", "") = text Then Return ch
+            Dim b = FindButton(ch, text)
+            If b IsNot Nothing Then Return b
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>The texts a form shows: its controls' and, for a message box, its message.</summary>
+    Public Function MessageText(f As Form) As String
+        Dim all As String = ""
+        For Each ch As Control In f.Controls
+            all &= ch.Text & vbLf
+        Next
+        For Each fi In f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If fi.FieldType Is GetType(String) Then all &= CStr(fi.GetValue(f)) & vbLf
+        Next
+        Return all
+    End Function
+
+    Private Sub tick_Tick(sender As Object, e As EventArgs) Handles tick.Tick
+        If steps.Count = 0 Then tick.Stop() : Exit Sub
+        Dim want = steps.Peek()
+        For Each f As Form In Application.OpenForms
+            If f.GetType().Name = want.Key AndAlso f.Visible Then
+                steps.Dequeue()
+                Seen.Add(f.GetType().Name & ":" & f.Text & ":" & MessageText(f))
+                want.Value.Invoke(f)
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+    Public Sub Pump(Optional ms As Integer = 200)
+        Dim until = Date.Now.AddMilliseconds(ms)
+        Do While Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Public ReadOnly Property Pending As Integer
+        Get
+            Return steps.Count
+        End Get
+    End Property
+End Module
