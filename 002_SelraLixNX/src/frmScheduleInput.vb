@@ -352,6 +352,14 @@ Friend Class frmScheduleInput
         kickTimeXmlDataWriteSub(strYYMMDD)
     End Sub
     Private mousePoint As Point
+    Private Sub frmScheduleInput2_MouseDown(sender As Object, e As MouseEventArgs)
+        If (e.Button And Windows.Forms.MouseButtons.Left) = _
+                Windows.Forms.MouseButtons.Left Then
+            ' The grabbed point is kept so MouseMove can move the form with it.
+            mousePoint = New Point(e.X, e.Y)
+            Me.Cursor = Cursors.SizeAll
+        End If
+    End Sub
     Private Sub frmScheduleInput2_MouseMove(sender As Object, e As MouseEventArgs) Handles MyBase.MouseMove
         If (e.Button And Windows.Forms.MouseButtons.Left) = _
                 Windows.Forms.MouseButtons.Left Then

@@ -37,6 +37,7 @@ Partial Friend Class frmTimeView
         ToolTip1.ToolTipTitle = "" ' タイトル
 
         dragBox = Rectangle.Empty
+        m_frmTimeView = Me
 
         ' Four grid rows per unit of timeviewIniTime. For example, 8 gives row 32.
         FirstRowIdx = timeviewIniTime * 4
@@ -130,6 +131,9 @@ Partial Friend Class frmTimeView
             SmallClassContextMenuDisposeSub()
         End If
 
+    End Sub
+    Private Sub frmTimeView_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        m_frmTimeView = Nothing
     End Sub
     Private Sub SplitContainer1_SplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles SplitContainer1.SplitterMoved
         If LoadSw = False Then Exit Sub

@@ -20,7 +20,89 @@ Module MdDragAndDrop操作
     Public dragText As String
     Public dragTag As String
     Public dragExpandFlag As Integer = 0
+    ''' <summary>
+    ''' The open time view. frmTimeView sets it on Load and clears it on FormClosed.
+    ''' </summary>
+    Public m_frmTimeView As Form
     Private Ct1 As Integer = 0
+    '------------------------------------------------------------------------
+    ' The start subs run on mouse-down. They record the source and the payload
+    ' "*", start, end, title, class, reminder, done flag (tab-separated) that doDrop1..4 read,
+    ' and the drag box that doDragMoveSub leaves to start the drag.
+    '------------------------------------------------------------------------
+    ' Day grids named "..NN" (NN is the yyyymmdd(0, NN) index), one row per entry of the day.
+    Public Sub doDragStartSub(ByVal DGView As DataGridView,
+                              ByVal e As MouseEventArgs)
+        Dim rowIdx As Integer = DGView.HitTest(e.X, e.Y).RowIndex
+        If rowIdx < 0 Then
+            dragBox = Rectangle.Empty
+            Exit Sub
+        End If
+        dragDGView = DGView
+        dragDGVIndex = CInt(Strings.Right(DGView.Name, 2))
+        dragRowIndex = rowIdx
+        dragDate = yyyymmdd(0, dragDGVIndex)
+        dragText = DragTextSetFunction(dragDate, dragRowIndex)
+        DragBoxSetSub(e)
+    End Sub
+
+    ' To-do list: columns are date (yy/MM/dd), content, class and frame flag.
+    Public Sub doDragStartSub2(ByVal sender As Object, ByVal e As MouseEventArgs)
+        Dim rowIdx As Integer = Md日時未定Schedule.TodoDGView.HitTest(e.X, e.Y).RowIndex
+        If rowIdx < 0 OrElse Md日時未定Schedule.TodoDGView.Item(1, rowIdx).Value = "" Then
+            dragBox = Rectangle.Empty
+            Exit Sub
+        End If
+        dragDGView = Md日時未定Schedule.TodoDGView
+        dragRowIndex = rowIdx
+        dragDate = DateTime.ParseExact(Md日時未定Schedule.TodoDGView.Item(0, rowIdx).Value, "yy/MM/dd", Globalization.CultureInfo.InvariantCulture)
+        dragTag = "9999"
+        With Md日時未定Schedule.TodoDGView
+            dragText = "*" & vbTab & "" & vbTab & "" & vbTab & .Item(1, rowIdx).Value & vbTab & .Item(2, rowIdx).Value & vbTab & "" &
+                       vbTab & kanryoFlagSetFunction(.Item(1, rowIdx)) & vbTab & .Item(3, rowIdx).Value
+        End With
+        DragBoxSetSub(e)
+    End Sub
+
+    ' Time view untimed grids "DGView1_NN": the column-0 Tag is the entry's position in the day.
+    ' The caller has checked that a filled row was hit.
+    Public Sub doDragStartSub3(ByVal sender As Object, ByVal e As MouseEventArgs)
+        Dim DGView As DataGridView = CType(sender, DataGridView)
+        dragDGView = DGView
+        dragRowIndex = DGView.HitTest(e.X, e.Y).RowIndex
+        dragColIndex = CInt(Strings.Right(DGView.Name, 2))
+        dragDate = yyyymmdd(0, dragColIndex)
+        dragTag = "8888"
+        dragText = DragTextSetFunction(dragDate, CInt(DGView.Item(0, dragRowIndex).Tag))
+        DragBoxSetSub(e)
+    End Sub
+
+    ' List view: the column-0 Tag is "yyyy/MM/dd" and the five-digit entry position.
+    Public Sub doDragStartSub4(ByVal e As MouseEventArgs)
+        Dim rowIdx As Integer = frmListView.DataGridView1.HitTest(e.X, e.Y).RowIndex
+        If rowIdx < 0 OrElse frmListView.DataGridView1.Item(1, rowIdx).Value = "" Then
+            dragBox = Rectangle.Empty
+            Exit Sub
+        End If
+        dragDGView = frmListView.DataGridView1
+        dragDate = CDate(frmListView.DataGridView1.Item(0, rowIdx).Tag.ToString.Substring(0, 10))
+        dragRowIndex = CInt(frmListView.DataGridView1.Item(0, rowIdx).Tag.ToString.Substring(10, 5))
+        dragText = DragTextSetFunction(dragDate, dragRowIndex)
+        DragBoxSetSub(e)
+    End Sub
+
+    Private Function DragTextSetFunction(ByVal ymd As Date, ByVal pos As Integer) As String
+        ScheduleExtendFunction(yoteiReadFunction(ymd))
+        DragTextSetFunction = "*" & vbTab & sTimeTbl(pos) & vbTab & sTimeTbl2(pos) & vbTab & sTitleTbl(pos) & vbTab &
+                              sColorTbl(pos) & vbTab & sKickDataTbl(pos) & vbTab & sKanryoFlagTbl(pos)
+    End Function
+
+    Private Sub DragBoxSetSub(ByVal e As MouseEventArgs)
+        ' A DragSize rectangle centred on the mouse-down point.
+        Dim dragSize As Size = SystemInformation.DragSize
+        dragBox = New Rectangle(New Point(e.X - (dragSize.Width \ 2), e.Y - (dragSize.Height \ 2)), dragSize)
+    End Sub
+
     '========================================================================
     ' D r a g X x x Sub
     '========================================================================
