@@ -44,11 +44,16 @@ Public Module Ui
     Private Sub tick_Tick(sender As Object, e As EventArgs) Handles tick.Tick
         If steps.Count = 0 Then tick.Stop() : Exit Sub
         Dim want = steps.Peek()
+        If Environment.GetEnvironmentVariable("UI_TRACE") <> "" Then
+            For Each f As Form In Application.OpenForms
+                Console.Error.WriteLine("open: " & f.GetType().Name & " " & f.Visible & " " & MessageText(f).Replace(vbLf, "|"))
+            Next
+        End If
         For Each f As Form In Application.OpenForms
             If f.GetType().Name = want.Key AndAlso f.Visible Then
                 steps.Dequeue()
                 Seen.Add(f.GetType().Name & ":" & f.Text & ":" & MessageText(f))
-                want.Value.Invoke(f)
+                f.BeginInvoke(want.Value, f)
                 Exit Sub
             End If
         Next
