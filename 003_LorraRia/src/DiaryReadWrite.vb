@@ -28,6 +28,7 @@ Public Class DiaryReadWrite
         cryptWorkFile = udtStart & "cryptWorkfile.rtf"
 
         File.Delete(cryptWorkFile)
+        File.Delete(fName)
         RTB1.SaveFile(cryptWorkFile)
         fileLength = FileLen(cryptWorkFile)
         If fileLength > 0 Then

@@ -64,7 +64,7 @@ Public Class Weather
             WeatherMarkIdx = weatherFileRec.weatherData
             If WeatherMarkIdx > 0 Then
                 ' Code 1 loads A00.png and code 12 loads A11.png. Code 0 leaves no mark.
-                weatherImageFile = splWeatherImageFolder & "\" & "A" & Format(WeatherMarkIdx - 1, "00") & ".png"
+                weatherImageFile = Path.Combine(splWeatherImageFolder, "A" & Format(WeatherMarkIdx - 1, "00") & ".png")
                 If File.Exists(weatherImageFile) Then
                     Try
                         WeatherMark = Image.FromFile(weatherImageFile)

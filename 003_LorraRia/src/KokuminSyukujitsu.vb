@@ -384,6 +384,14 @@ Public Class KokuminSyukujitsu
                 If CDate(yyyy & "/02/11").DayOfWeek = System.DayOfWeek.Sunday Then
                     Syukujitsu = "振替休日"
                 End If
+            Case "02/24"
+                If yyyy >= 2020 AndAlso CDate(yyyy & "/02/23").DayOfWeek = System.DayOfWeek.Sunday Then
+                    Syukujitsu = "振替休日"
+                End If
+            Case "08/12"
+                If yyyy <> 2020 AndAlso yyyy <> 2021 AndAlso CDate(yyyy & "/08/11").DayOfWeek = System.DayOfWeek.Sunday Then
+                    Syukujitsu = "振替休日"
+                End If
             Case "04/30"
                 If CDate(yyyy & "/04/29").DayOfWeek = System.DayOfWeek.Sunday Then
                     Syukujitsu = "振替休日"
