@@ -17,7 +17,8 @@ Module MdClipboard
             Dim ClipObj As IDataObject
             ClipObj = Clipboard.GetDataObject()
 
-            Return ClipObj.GetDataPresent(DataFormats.Text)
+            ' Mono gives Nothing for an empty clipboard, where .NET gives an empty data object.
+            Return ClipObj IsNot Nothing AndAlso ClipObj.GetDataPresent(DataFormats.Text)
 
         Catch ex As Exception
             ClipboardPresentCheck = False
@@ -48,7 +49,8 @@ Module MdClipboard
             ClipObj = Clipboard.GetDataObject()
 
             If ClipObj.GetDataPresent(DataFormats.Text) = True Then
-                Return CStr(ClipObj.GetData(DataFormats.Text))
+                ' UnicodeText: Mono hands DataFormats.Text over as Latin-1, which turns 会議 into ??.
+                Return CStr(ClipObj.GetData(DataFormats.UnicodeText))
             Else
                 Return ""
             End If

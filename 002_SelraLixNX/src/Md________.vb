@@ -144,7 +144,9 @@ Module Mdセルへの直接入力
         Dim glb_point As Point = DGView.PointToScreen(New Point(cellRect.X, cellRect.Y))
 
         'グローバル座標をクライアント座標へ変換
-        If DGView Is frmListView.DataGridView1 Then
+        ' CurrentView first: touching frmListView from another view makes its default instance,
+        ' and under Mono its InitializeComponent then raises Scroll before Load made TextBox1.
+        If CurrentView = 3 AndAlso DGView Is frmListView.DataGridView1 Then
             tBox.Location = New Point(frmMDIForm.PointToClient(glb_point).X + 1, frmMDIForm.PointToClient(glb_point).Y - 1)
             tBox.Width = DGView.Item(Col, Row).Size.Width - 4 * perDPIX
         Else

@@ -576,7 +576,8 @@ Public Class frmCalendar
 
             Dim Info As DataGridView.HitTestInfo = InputDGView.HitTest(e.X, e.Y)
             ' 日付欄のクリックはその曜日の列幅を広げる/戻す
-            If Not Info.Equals(DataGridView.HitTestInfo.Nowhere) And Info.RowIndex = -1 Then
+            ' (Type で見る: Mono の HitTest は空き領域でも座標を持ち HitTestInfo.Nowhere と等しくならない)
+            If Info.Type <> DataGridViewHitTestType.None And Info.RowIndex = -1 Then
                 Call ColPowerExpandEngineSub(InputDGViewIdx Mod 7)
             Else
 
