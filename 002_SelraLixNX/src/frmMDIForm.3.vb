@@ -91,6 +91,9 @@ Partial Friend Class frmMDIForm
                             Me.ssLabel2.Text = ""
                             Application.DoEvents()
                             Me.Cursor = Cursors.Default
+
+                        Case vbNo
+                            Call TrailRunSub()
                     End Select
 
                 ' No upload is done; only the local exit saves run.
