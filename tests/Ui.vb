@@ -53,6 +53,10 @@ Public Module Ui
             If f.GetType().Name = want.Key AndAlso f.Visible Then
                 steps.Dequeue()
                 Seen.Add(f.GetType().Name & ":" & f.Text & ":" & MessageText(f))
+                ' Mono makes the active form the owner of a message box or dialog and never
+                ' disposes it; its finalizer would lay out that (maybe disposed) owner at exit and
+                ' crash the run.
+                f.Owner = Nothing
                 f.BeginInvoke(want.Value, f)
                 Exit Sub
             End If

@@ -17,7 +17,8 @@ Module MdClipboard
             Dim ClipObj As IDataObject
             ClipObj = Clipboard.GetDataObject()
 
-            Return ClipObj.GetDataPresent(DataFormats.Text)
+            ' Mono gives Nothing for an empty clipboard.
+            Return ClipObj IsNot Nothing AndAlso ClipObj.GetDataPresent(DataFormats.Text)
 
         Catch ex As Exception
             ClipboardPresentCheck = False
@@ -47,8 +48,10 @@ Module MdClipboard
 
             ClipObj = Clipboard.GetDataObject()
 
-            If ClipObj.GetDataPresent(DataFormats.Text) = True Then
-                Return CStr(ClipObj.GetData(DataFormats.Text))
+            If ClipObj IsNot Nothing AndAlso ClipObj.GetDataPresent(DataFormats.Text) = True Then
+                ' Read as Unicode: Mono gives the ANSI Text form through Latin-1, which turns
+                ' Japanese into "?".
+                Return CStr(ClipObj.GetData(DataFormats.UnicodeText))
             Else
                 Return ""
             End If

@@ -598,6 +598,8 @@ Friend Class frmListView
     '　処理内容 : スクロール時（入力中なら、終了させる)
     '*********************************************************************************
     Private Sub DataGridView1_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles DataGridView1.Scroll
+        ' Mono scrolls the grid while the form is still being built, before Load makes TextBox1.
+        If LoadSw = False Then Exit Sub
         If TextBox1.Visible Then
             ' The overlay box does not move with the rows, so scrolling discards the edit rather
             ' than committing it.

@@ -319,8 +319,7 @@ Friend Class frmScheduleInput
         For i = 0 To DataGridView1.RowCount - 1
             If DataGridView1.Item(3, i).Value <> "" Then
                 ' Each kept row grows the tables by one, in grid order. If grid rows 0 and 2 are
-                ' filled, j takes 0 and 1, and sColorTbl(1) gets colorBuff(2). If no row is
-                ' filled, the tables keep their old length and only scheduleKensu drops to 0.
+                ' filled, j takes 0 and 1, and sColorTbl(1) gets colorBuff(2).
                 ReDim Preserve sTitleTbl(j)
                 ReDim Preserve sColorTbl(j)
                 ReDim Preserve sTimeTbl(j)
@@ -338,6 +337,8 @@ Friend Class frmScheduleInput
                 j = j + 1
             End If
         Next
+        ' With no row kept the tables are emptied, so the day is written as having no entries.
+        If j = 0 Then ScheduleExtendFunction("")
         scheduleKensu = j
         torokuSortSub(scheduleKensu)
 
@@ -388,8 +389,8 @@ Friend Class frmScheduleInput
 
         '② フォームのRegionプロパティに、GraphicsPathのRegionオブジェクトを設定する
         Dim rg As New System.Drawing.Region(gp)
+        ' The form keeps using the region (Mono clips its painting with it), so it is not disposed.
         Me.Region = rg
-        rg.Dispose()
         gp.Dispose()
     End Sub
     Private Sub HelpPaintSub(ByRef e As PaintEventArgs)
@@ -401,8 +402,8 @@ Friend Class frmScheduleInput
         g.DrawArc(p, Me.Width - XY - 1, Me.Height - (XY * 2) - 1, XY - 1, XY - 1, 0, 90)
         '右側のシールド線の描画
         g.DrawLine(p, Me.Width - 2, Me.Height - XY - 1, Me.Width - 2, 0)
+        ' e.Graphics belongs to the paint event (Mono paints on with it), so it is not disposed.
         p.Dispose()
-        g.Dispose()
     End Sub
     Private Sub OnePointButton_MouseEnter(sender As Object, e As EventArgs) Handles OnePointButton.MouseEnter
         OnePointButton.Image = My.Resources.OnePointIcon2

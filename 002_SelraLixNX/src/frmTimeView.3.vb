@@ -324,6 +324,28 @@ Partial Class frmTimeView
 
     End Sub
 
+    Private Sub DataGridView1_MouseDown_Drag(ByVal sender As Object, ByVal e As MouseEventArgs) Handles DataGridView1.MouseDown
+
+        ' A press on an entry starts its move, and one on the grip band of its first or last row
+        ' (the bands DataGridView1_MouseMove_Expand shows) a resize of that edge.
+        dragBox = Rectangle.Empty
+        dragExpandFlag = 0
+        If TextBox1.Visible OrElse e.Button <> MouseButtons.Left Then Exit Sub
+        Dim hTest As DataGridView.HitTestInfo = DataGridView1.HitTest(e.X, e.Y)
+        If hTest.RowIndex = -1 OrElse hTest.ColumnIndex <= 0 OrElse hTest.ColumnIndex >= timeviewCols + 1 Then Exit Sub
+        Dim tagId As String = DataGridView1(hTest.ColumnIndex, hTest.RowIndex).Tag.ToString
+        If tagId.Substring(0, 2) = "00" Then Exit Sub
+        ' The row's own rectangle, as Mono's HitTestInfo.RowY gives the pointer's y.
+        Dim rowRect As Rectangle = DataGridView1.GetRowDisplayRectangle(hTest.RowIndex, False)
+        If Array.IndexOf(New String() {"01", "11", "04", "14"}, tagId.Substring(2, 2)) >= 0 AndAlso e.Y <= rowRect.Top + 4 Then
+            dragExpandFlag = 1
+        ElseIf Array.IndexOf(New String() {"03", "13", "04", "14"}, tagId.Substring(2, 2)) >= 0 AndAlso e.Y >= rowRect.Bottom - 4 Then
+            dragExpandFlag = 2
+        End If
+        doDragStartSub3(sender, e)
+
+    End Sub
+
     Private Sub DGView1_MouseMove_Drag(ByVal sender As Object, ByVal e As MouseEventArgs)
 
         doDragMoveSub(sender, e)

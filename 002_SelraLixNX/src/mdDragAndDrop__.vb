@@ -65,10 +65,20 @@ Module MdDragAndDrop操作
     End Sub
 
     ' Time view untimed grids "DGView1_NN": the column-0 Tag is the entry's position in the day.
-    ' The caller has checked that a filled row was hit.
+    ' Time view DataGridView1: the column is the day plus one and the cell Tag is the 1-based
+    ' entry number, the edge kind and the class. The caller has checked that a filled cell was hit.
     Public Sub doDragStartSub3(ByVal sender As Object, ByVal e As MouseEventArgs)
         Dim DGView As DataGridView = CType(sender, DataGridView)
         dragDGView = DGView
+        If DGView Is frmTimeView.DataGridView1 Then
+            dragRowIndex = DGView.HitTest(e.X, e.Y).RowIndex
+            dragColIndex = DGView.HitTest(e.X, e.Y).ColumnIndex
+            dragDate = yyyymmdd(0, dragColIndex - 1)
+            dragTag = DGView.Item(dragColIndex, dragRowIndex).Tag
+            dragText = DragTextSetFunction(dragDate, CInt(dragTag.Substring(0, 2)) - 1)
+            DragBoxSetSub(e)
+            Exit Sub
+        End If
         dragRowIndex = DGView.HitTest(e.X, e.Y).RowIndex
         dragColIndex = CInt(Strings.Right(DGView.Name, 2))
         dragDate = yyyymmdd(0, dragColIndex)
