@@ -17,7 +17,7 @@ Module MdClipboard
             Dim ClipObj As IDataObject
             ClipObj = Clipboard.GetDataObject()
 
-            ' Mono gives Nothing for an empty clipboard, where .NET gives an empty data object.
+            ' Mono gives Nothing for an empty clipboard.
             Return ClipObj IsNot Nothing AndAlso ClipObj.GetDataPresent(DataFormats.Text)
 
         Catch ex As Exception
@@ -48,8 +48,9 @@ Module MdClipboard
 
             ClipObj = Clipboard.GetDataObject()
 
-            If ClipObj.GetDataPresent(DataFormats.Text) = True Then
-                ' UnicodeText: Mono hands DataFormats.Text over as Latin-1, which turns 会議 into ??.
+            If ClipObj IsNot Nothing AndAlso ClipObj.GetDataPresent(DataFormats.Text) = True Then
+                ' Read as Unicode: Mono gives the ANSI Text form through Latin-1, which turns
+                ' Japanese into "?".
                 Return CStr(ClipObj.GetData(DataFormats.UnicodeText))
             Else
                 Return ""
