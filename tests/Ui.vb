@@ -15,14 +15,9 @@ Public Module Ui
         tick.Start()
     End Sub
 
-    ''' <summary>Clicks the button with this text (a message box's OK, Yes, No...). The form is let go
-    ''' of its owner first: under Mono a message box is left to the finalizer, which would lay out an
-    ''' owner whose fonts are gone by then and kill the process at its exit.</summary>
+    ''' <summary>Clicks the button with this text (a message box's OK, Yes, No...).</summary>
     Public Function Click(text As String) As Action(Of Form)
-        Return Sub(f)
-                   f.Owner = Nothing
-                   FindButton(f, text).PerformClick()
-               End Sub
+        Return Sub(f) FindButton(f, text).PerformClick()
     End Function
 
     Public Function FindButton(c As Control, text As String) As Button
