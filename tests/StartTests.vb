@@ -13,12 +13,19 @@ Public Class StartTests
 
     ''' <summary>Runs the program; onMain acts on the main window once it is up, then it is closed.</summary>
     Friend Shared Sub RunProgram(onMain As Action(Of frmMDIForm), Optional args As String() = Nothing)
+        ' A failed check inside onMain still closes the window, and fails the test after the run.
+        Dim failed As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
         Ui.Answer("frmMDIForm", Sub(f)
-                                    onMain(DirectCast(f, frmMDIForm))
+                                    Try
+                                        onMain(DirectCast(f, frmMDIForm))
+                                    Catch ex As Exception
+                                        failed = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
+                                    End Try
                                     f.Close()
                                 End Sub)
         Dim app As New Global.SelraLix.NX.My.MyApplication
         app.Run(If(args, New String() {"/nosplash"}))
+        If failed IsNot Nothing Then failed.Throw()
     End Sub
 
     ''' <summary>The licence dialog: a wrong key is refused, then the dialog is closed.</summary>

@@ -6,6 +6,9 @@ Public Module Ui
     Private ReadOnly steps As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
     Private WithEvents tick As Timer
     Public ReadOnly Seen As New List(Of String)
+    ' Mono's MsgBox leaves its form undisposed, owned by the form that was active; finalized at
+    ' exit after its owner's font, it crashes the runner. Answered message boxes are disposed here.
+    Private ReadOnly answered As New List(Of Form)
 
     Public Sub Answer(formType As String, action As Action(Of Form))
         steps.Enqueue(New KeyValuePair(Of String, Action(Of Form))(formType, action))
@@ -42,7 +45,14 @@ Public Module Ui
     End Function
 
     Private Sub tick_Tick(sender As Object, e As EventArgs) Handles tick.Tick
-        If steps.Count = 0 Then tick.Stop() : Exit Sub
+        For Each done In answered.Where(Function(x) Not x.Visible).ToList()
+            answered.Remove(done)
+            done.Dispose()
+        Next
+        If steps.Count = 0 Then
+            If answered.Count = 0 Then tick.Stop()
+            Exit Sub
+        End If
         Dim want = steps.Peek()
         If Environment.GetEnvironmentVariable("UI_TRACE") <> "" Then
             For Each f As Form In Application.OpenForms
@@ -53,6 +63,7 @@ Public Module Ui
             If f.GetType().Name = want.Key AndAlso f.Visible Then
                 steps.Dequeue()
                 Seen.Add(f.GetType().Name & ":" & f.Text & ":" & MessageText(f))
+                If f.GetType().Name = "MessageBoxForm" Then answered.Add(f)
                 f.BeginInvoke(want.Value, f)
                 Exit Sub
             End If

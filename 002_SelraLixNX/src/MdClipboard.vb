@@ -16,6 +16,8 @@ Module MdClipboard
         Try
             Dim ClipObj As IDataObject
             ClipObj = Clipboard.GetDataObject()
+            ' Mono gives Nothing for an empty clipboard.
+            If ClipObj Is Nothing Then Return False
 
             Return ClipObj.GetDataPresent(DataFormats.Text)
 

@@ -1035,6 +1035,7 @@ Partial Friend Class frmMDIForm
 
         For i = 0 To DeleteIndex - 1
             xmlKtRoot.RemoveChild(xkDelete(i))
+            kickUpdateSw = True
         Next
 
     End Sub
