@@ -16,6 +16,8 @@ Module MdClipboard
         Try
             Dim ClipObj As IDataObject
             ClipObj = Clipboard.GetDataObject()
+            ' Mono gives Nothing for an empty clipboard.
+            If ClipObj Is Nothing Then Return False
 
             ' Mono gives Nothing for an empty clipboard.
             Return ClipObj IsNot Nothing AndAlso ClipObj.GetDataPresent(DataFormats.Text)
