@@ -53,6 +53,9 @@ Public Module Ui
             If f.GetType().Name = want.Key AndAlso f.Visible Then
                 steps.Dequeue()
                 Seen.Add(f.GetType().Name & ":" & f.Text & ":" & MessageText(f))
+                ' Mono never disposes a message box, nor do modal default forms get disposed: finalized at exit, such a
+                ' form lays out its owner (or owned box) after their fonts are gone, and the crash fails the run
+                GC.SuppressFinalize(f)
                 f.BeginInvoke(want.Value, f)
                 Exit Sub
             End If

@@ -309,7 +309,8 @@ Partial Friend Class frmConfiguration
         CheckBox5.Checked = weekFlag
         CheckBox15.Checked = deleteFlag
         NumericUpDown4.Enabled = CheckBox15.Checked
-        NumericUpDown4.Text = deleteTukiSu
+        ' Set as Value: Mono's NumericUpDown drops a Text set here when Minimum below moves the value.
+        NumericUpDown4.Value = deleteTukiSu
         ' The allowed range is 1 to 12.
         NumericUpDown4.Maximum = 12
         NumericUpDown4.Minimum = 1
