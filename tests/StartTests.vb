@@ -19,6 +19,9 @@ Public Class StartTests
                                 End Sub)
         Dim app As New Global.SelraLix.NX.My.MyApplication
         app.Run(If(args, New String() {"/nosplash"}))
+        ' The closed licence dialog owns the message box that refused the key. Left to the finalizers,
+        ' Mono's message box lays the dialog out after the dialog's fonts are gone, and the process dies.
+        Global.SelraLix.NX.My.MyProject.Forms.frmLicense.Dispose()
     End Sub
 
     ''' <summary>The licence dialog: a wrong key is refused, then the dialog is closed.</summary>

@@ -17,7 +17,8 @@ Module MdClipboard
             Dim ClipObj As IDataObject
             ClipObj = Clipboard.GetDataObject()
 
-            Return ClipObj.GetDataPresent(DataFormats.Text)
+            ' Mono gives Nothing for an empty clipboard, where Windows gives an empty data object.
+            Return ClipObj IsNot Nothing AndAlso ClipObj.GetDataPresent(DataFormats.Text)
 
         Catch ex As Exception
             ClipboardPresentCheck = False

@@ -435,6 +435,8 @@ Module Md日時未定Schedule
         ' unchanged or the edit was cancelled.
         If (para.ToLower = "enter" AndAlso TextBox2.Text <> oldCellText) Then
             PreUndoDataSaveSub(2, #12:00:00 AM#, #12:00:00 AM#)
+            ' Mono drops values set in the grid's new row, so the row is made a real one first.
+            If TodoDGView.Rows(TodoRowIdx).IsNewRow Then TodoDGView.Rows.Add()
             '発生日時が未入力なら発生日時を入力する
             If TodoDGView.Item(0, TodoRowIdx).Value = "" Then
                 ' A row with no date gets today's date as yy/MM/dd when its content is first

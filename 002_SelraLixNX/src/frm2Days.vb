@@ -673,7 +673,8 @@ Friend Class frm2Days
                 tIdx = InputDGView.HitTest(e.X, e.Y)         '選択された位置を示す
 
                 '全ての表示セルは既に占有されている
-                If tIdx.Equals(DataGridView.HitTestInfo.Nowhere) Or Not tIdx.RowIndex = -1 Then
+                ' (Type None is Nowhere; Mono's HitTest gives the point's coordinates there, so Equals fails.)
+                If tIdx.Type = DataGridViewHitTestType.None Or Not tIdx.RowIndex = -1 Then
 
                     ' Here RowIndex -1 can only mean Nowhere, so a new empty row is appended at
                     ' the bottom for the entry.

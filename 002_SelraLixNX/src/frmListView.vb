@@ -457,8 +457,7 @@ Friend Class frmListView
             dispdate = iFirstDate.AddDays(cnt).ToString("yyyy/MM/dd")
             ' yoteiReadFunction refills the shared per-day arrays (sTitleTbl and the rest). They
             ' hold only this day until the next call.
-            ii = yoteiReadFunction(CDate(dispdate))   '内部配列に読込、件数を返す
-            ii = ScheduleExtendFunction(ii)           '繰り返し指定データを作成
+            ii = ScheduleExtendFunction(yoteiReadFunction(CDate(dispdate)))   '内部配列に読込、件数を返す
             If ii = 0 Then   'データなし
                 datarow = datarow + 1
                 DataGridView1.Rows.Add(1)
@@ -598,6 +597,8 @@ Friend Class frmListView
     '　処理内容 : スクロール時（入力中なら、終了させる)
     '*********************************************************************************
     Private Sub DataGridView1_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles DataGridView1.Scroll
+        ' Mono scrolls the grid while InitializeComponent sizes it, before Load has made TextBox1.
+        If LoadSw = False Then Exit Sub
         If TextBox1.Visible Then
             ' The overlay box does not move with the rows, so scrolling discards the edit rather
             ' than committing it.
@@ -756,8 +757,7 @@ Friend Class frmListView
             End If
             ' This reloads the shared per-day arrays for the hovered day, replacing whatever day
             ' was loaded before.
-            Dim cc As Integer = yoteiReadFunction(nowDate)  '内部配列に読込、件数を返す
-            cc = ScheduleExtendFunction(cc)                 '繰り返し指定データを作成
+            Dim cc As Integer = ScheduleExtendFunction(yoteiReadFunction(nowDate))  '内部配列に読込、件数を返す
             Dim scnt As Integer = 0      'カウンター
             For cnt As Integer = 0 To cc - 1
                 If scnt = 0 Then

@@ -880,7 +880,8 @@ Friend Class frmNoteView
 
             Dim Info As DataGridView.HitTestInfo = InputDGView.HitTest(e.X, e.Y)
             ' A click on the header toggles expansion of that day instead of starting an edit.
-            If Not Info.Equals(DataGridView.HitTestInfo.Nowhere) And Info.RowIndex = -1 Then
+            ' (Type None is Nowhere; Mono's HitTest gives the point's coordinates there, so Equals fails.)
+            If Not Info.Type = DataGridViewHitTestType.None And Info.RowIndex = -1 Then
                 Call RowPowerExpandEngineSub(InputDGViewIdx)
             Else
 

@@ -101,6 +101,8 @@ Partial Friend Class frmTimeView
     End Sub
 
     Private Sub DataGridView1_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles DataGridView1.Scroll
+        ' Mono scrolls the grid while InitializeComponent sizes it, before Load has made TextBox1.
+        If LoadSw = False Then Exit Sub
         '前の内容を確定しないで別のセルを選択した場合も
         If TextBox1.Visible Then
             ' The editor sits over the cell where it was placed, so after a scroll the edit is
