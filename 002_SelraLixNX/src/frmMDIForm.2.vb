@@ -92,6 +92,9 @@ Partial Friend Class frmMDIForm
                 ' WindowStateSave is not updated here, so it keeps the last non-minimized state
                 ' for restoring.
                 If taskTrayFlag = True Then
+                    ' Mono raises Resize again while a minimized form is shown from the tray: it is
+                    ' already there.
+                    If NotifyIcon1.Visible Then Exit Sub
                     Me.Visible = False
                     NotifyIcon1.Visible = True
                     ' The balloon tip appears only while taskTrayBaloon is False.

@@ -307,6 +307,8 @@ Partial Friend Class frmMDIForm
         ' 0 restores the saved window state, and any other value maximizes. IIf returns Object,
         ' which is converted to FormWindowState on assignment.
         Me.WindowState = IIf(wSize = 0, Me.WindowStateSave, FormWindowState.Maximized)
+        ' Mono raises no Resize on a restore, so the desktop calendar is closed here as well.
+        frmDesktopCalendar.Close()
 
     End Sub
 #End Region
