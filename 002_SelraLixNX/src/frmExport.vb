@@ -131,6 +131,7 @@ Friend Class frmExport
             'フォルダーごとの繰り返し
             Dim dirPath As String                                   'フォルダーパス変数
             Dim dirNames() As String = Directory.GetDirectories(MyPlanPath)
+            Array.Sort(dirNames)                                    'Mono (Linux) lists folders unsorted, Windows by name
             For Each dirPath In dirNames
                 Dim dirName As String
                 dirName = System.IO.Path.GetFileName(dirPath)       'フォルダー名を変数に代入　dirName = フォルダー名
@@ -139,6 +140,7 @@ Friend Class frmExport
                     'フォルダー内のファイルごとの操作
                     Dim fPath As String                             'ファイルパス変数
                     Dim flNames() As String = Directory.GetFiles(dirPath)
+                    Array.Sort(flNames)
                     For Each fPath In flNames
                         Dim flName As String
                         Dim flExtension As String

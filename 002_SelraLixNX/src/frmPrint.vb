@@ -345,22 +345,22 @@ Public Class frmPrint
         pageCtr = 0
         RichTextBox1.Clear()
         Me.Cursor = Cursors.WaitCursor
-        ' Printed days come from yyyymmdd(0, firstPos..lastPos), not from pFirstDate and
-        ' pLastDate.
+        ' Printed days run from pFirstDate and are read from their files: the list view keeps no
+        ' yyyymmdd(0, ...) of its own, and its ListDays may pass the 42 cells.
         For i = firstPos To lastPos
-            schCount = ScheduleExtendFunction(scheduleData(0, i))
+            schCount = ScheduleExtendFunction(yoteiReadFunction(pFirstDate.AddDays(i)))
             ' Days with a count of zero or less get no heading at all. The s*Tbl arrays are read
             ' only for indexes 0 to schCount-1 after this call.
             If schCount <= 0 Then GoTo continue2
             '
-            wdayName = WeekdayName(Weekday(yyyymmdd(0, i), _
+            wdayName = WeekdayName(Weekday(pFirstDate.AddDays(i), _
                 FirstDayOfWeek.Sunday), True, FirstDayOfWeek.System)
             Call AppendTextToRTB(RichTextBox1, _
-                vbCrLf & "▽ " & yyyymmdd(0, i).ToString("yyyy/MM/dd") & " (" & wdayName & ")", _
+                vbCrLf & "▽ " & pFirstDate.AddDays(i).ToString("yyyy/MM/dd") & " (" & wdayName & ")", _
                 FontStyle.Underline)
             '記念日
-            If Not kinen(0, i) = "" Then
-                Call AppendTextToRTB(RichTextBox1, "    " & kinen(0, i), _
+            If Not kinenFileReadEnginefunction(pFirstDate.AddDays(i)) = "" Then
+                Call AppendTextToRTB(RichTextBox1, "    " & kinenFileReadEnginefunction(pFirstDate.AddDays(i)), _
                         FontStyle.Underline)
             End If
             Call AppendTextToRTB(RichTextBox1, vbCrLf, _
@@ -460,6 +460,9 @@ continue2:
     '===============================================
     Private Sub PrinterSettingsSub()
         PrintDocument1.PrinterSettings.PrinterName = defaultPrinter
+        ' Mono's print and preview dialogs leave their controller on the document, so that the
+        ' next print or preview of this dialog would go to the last one's: start from a plain one.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
         ' A new PageSettings object discards earlier changes. The saved margins, paper,
         ' orientation and source are then the only values applied.
         PrintDocument1.DefaultPageSettings = New System.Drawing.Printing.PageSettings()

@@ -1,8 +1,9 @@
 ''' <summary>
 ''' Stand-in for Excel's interop assembly (Microsoft.Office.Interop.Excel), which is not to be had
 ''' here: only the types and members that the program's Excel output uses. It keeps each sheet's
-''' cell values and writes them on SaveAs as tab-separated text. Formatting (fonts, colours,
-''' borders, sizes, alignment) is taken and dropped, and Visible shows nothing.
+''' cell values and writes them on SaveAs as tab-separated text, struck-through characters between
+''' "~~" and "~~". Other formatting (fonts, colours, borders, sizes, alignment) is taken and
+''' dropped, and Visible shows nothing.
 ''' </summary>
 <System.Runtime.InteropServices.ProgId("Excel.Application")>
 Public Class Application
@@ -23,6 +24,8 @@ Public Class Application
         End Get
         Set(ByVal value As Object)
             ActiveSheet.Values((row, column)) = value
+            ' As in Excel, a new value drops the formatting of its characters.
+            ActiveSheet.Struck.Remove((row, column))
         End Set
     End Property
 
@@ -90,6 +93,8 @@ End Class
 Public Class Worksheet
     Public Property Name As String
     Friend ReadOnly Values As New Dictionary(Of (Integer, Integer), Object)
+    ''' <summary>Each cell's struck-through characters: 1-based start and length.</summary>
+    Friend ReadOnly Struck As New Dictionary(Of (Integer, Integer), List(Of (Integer, Integer)))
 
     Public ReadOnly Property Rows As Range
         Get
@@ -113,6 +118,14 @@ Public Class Worksheet
             Dim fields(lastColumn - 1) As String
             For column As Integer = 1 To lastColumn
                 Dim text As String = New Range(Me, row, column, row, column).Text
+                Dim ranges As List(Of (Integer, Integer)) = Nothing
+                If Struck.TryGetValue((row, column), ranges) Then
+                    For Each r In ranges.OrderByDescending(Function(x) x.Item1)
+                        Dim first As Integer = Math.Min(r.Item1 - 1, text.Length)
+                        Dim last As Integer = Math.Min(first + r.Item2, text.Length)
+                        text = text.Insert(last, "~~").Insert(first, "~~")
+                    Next
+                End If
                 If text.IndexOfAny({ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, """"c}) >= 0 Then
                     text = """" & text.Replace("""", """""") & """"
                 End If
@@ -159,7 +172,7 @@ Public Class Range
     End Property
 
     Public Function Characters(ByVal start As Integer, ByVal length As Integer) As Characters
-        Return New Characters
+        Return New Characters(sheet, Row1, Column1, start, length)
     End Function
 
     Public Sub AutoFit()
@@ -168,13 +181,32 @@ End Class
 
 Public Class Characters
     Public ReadOnly Property Font As New Font
+
+    Friend Sub New(ByVal sheet As Worksheet, ByVal row As Integer, ByVal column As Integer, ByVal start As Integer, ByVal length As Integer)
+        Font.StruckThrough = Sub()
+                                 If Not sheet.Struck.ContainsKey((row, column)) Then sheet.Struck((row, column)) = New List(Of (Integer, Integer))
+                                 sheet.Struck((row, column)).Add((start, length))
+                             End Sub
+    End Sub
 End Class
 
 Public Class Font
     Public Property Name As String
     Public Property Size As Double
     Public Property Color As Integer
+    ' Set on the font of some characters: records them as struck through.
+    Friend StruckThrough As Action
+    Private strike As Boolean
+
     Public Property Strikethrough As Boolean
+        Get
+            Return strike
+        End Get
+        Set(ByVal value As Boolean)
+            strike = value
+            If value AndAlso StruckThrough IsNot Nothing Then StruckThrough()
+        End Set
+    End Property
 End Class
 
 Public Class Interior
