@@ -46,7 +46,7 @@ Public Module Ui
         Dim want = steps.Peek()
         If Environment.GetEnvironmentVariable("UI_TRACE") <> "" Then
             For Each f As Form In Application.OpenForms
-                Console.Error.WriteLine("open: " & f.GetType().Name & " " & f.Visible & " " & MessageText(f).Replace(vbLf, "|"))
+                Console.Error.WriteLine("want " & want.Key & " open: " & f.GetType().Name & " " & f.Visible & " " & MessageText(f).Replace(vbLf, "|"))
             Next
         End If
         For Each f As Form In Application.OpenForms

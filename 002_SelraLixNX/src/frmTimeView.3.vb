@@ -316,6 +316,8 @@ Partial Class frmTimeView
 
     Private Sub DGView1_MouseDown_Drag(ByVal sender As Object, ByVal e As MouseEventArgs)
 
+        ' A box left by an earlier press elsewhere must not start a drag from here.
+        dragBox = Rectangle.Empty
         Dim hTest As DataGridView.HitTestInfo = CType(sender, DataGridView).HitTest(e.X, e.Y)
         If hTest.RowIndex = -1 Then Exit Sub
         ' No drag starts from an empty cell.
