@@ -214,7 +214,7 @@ Public Class StartJobsTests
                                         End Sub))
         Finally
             For i = 0 To keys.Length - 1
-                If saved(i) Is Nothing Then DeleteSetting("SelraLix.NX", keys(i)(0), keys(i)(1)) Else SaveSetting("SelraLix.NX", keys(i)(0), keys(i)(1), saved(i))
+                If String.IsNullOrEmpty(saved(i)) Then DeleteSetting("SelraLix.NX", keys(i)(0), keys(i)(1)) Else SaveSetting("SelraLix.NX", keys(i)(0), keys(i)(1), saved(i))
             Next
         End Try
         Assert.Equal(0, Ui.Pending)
