@@ -126,7 +126,7 @@ Public Class HolidayHelpTests
     Public Sub HelpPageShipsBesideTheProgramAndAboutDialogsOpen()
         ' HelpSub opens Application.StartupPath\Html\Help.htm; Mono's shell execute cannot start it (see the report)
         Dim help = Path.Combine(Path.GetDirectoryName(GetType(frmMDIForm).Assembly.Location), "Html", "Help.htm")
-        Assert.Contains("<title>徒然MyPlan.NX 操作方法</title>", File.ReadAllText(help))
+        Assert.Contains("<title>SelraLix.NX 操作方法</title>", File.ReadAllText(help))
 
         NewRoot()
         StartTests.AnswerLicence()

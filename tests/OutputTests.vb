@@ -177,7 +177,7 @@ Public Class OutputTests
     End Sub
 
     <Fact>
-    Public Sub NoteAndTwoDaysViewsPrintTheirOwnDays()
+    Public Sub NoteListAndTwoDaysViewsPrintTheirOwnDays()
         NeedPrinter()
         Dim root = NewData(1)
         For i = -20 To 20
@@ -187,9 +187,10 @@ Public Class OutputTests
         Dim shown As New Dictionary(Of Integer, String())
         StartTests.RunProgram(
             Sub(m)
-                For Each v In {1, 4}
+                For Each v In {1, 3, 4}
                     m.ViewOpenSub(v)
-                    shown(v) = Enumerable.Range(0, If(v = 1, 14, 2)).Select(Function(i) yyyymmdd(0, i).ToString("yyyy/MM/dd")).ToArray()
+                    shown(v) = If(v = 3, Enumerable.Range(0, ListDays).Select(Function(i) iFirstDate.AddDays(i)).Where(Function(d) d <= Today.AddDays(20)).Select(Function(d) d.ToString("yyyy/MM/dd")).ToArray(),
+                                  Enumerable.Range(0, If(v = 1, 14, 2)).Select(Function(i) yyyymmdd(0, i).ToString("yyyy/MM/dd")).ToArray())
                     Dim pages As List(Of String) = Nothing
                     Ui.Answer("frmPrint", Sub(f)
                                               pages = PageTexts(DirectCast(f, frmPrint))
@@ -205,6 +206,7 @@ Public Class OutputTests
         Assert.Equal(0, Ui.Pending)
         Assert.Equal(14, shown(1).Distinct().Count())
         Assert.Equal(shown(1), printed(1))
+        Assert.Equal(shown(3), printed(3))
         Assert.Equal({Today.ToString("yyyy/MM/dd"), Today.AddDays(1).ToString("yyyy/MM/dd")}, printed(4))
     End Sub
 
@@ -243,14 +245,15 @@ Public Class OutputTests
         Dim root = NewData(0)
         WriteDay(root, Today, "alpha|am 9:00|am 10:00", "beta|||1", "gamma")
         WriteDay(root, Today.AddDays(1), "delta|||1", "epsilon|pm 2:00")
-        Dim xls = Path.Combine(Path.GetTempPath(), "徒然MyPlan.NX.xls")
         Dim sheets As New List(Of String)
         StartTests.RunProgram(
             Sub(m)
-                For Each v In {0, 1, 4}
+                For Each v In {0, 1, 4, 3}
                     m.ViewOpenSub(v)
-                    File.Delete(xls)
+                    Dim before = Date.Now.AddSeconds(-1)
                     ClickItem(If(v = 0, DirectCast(m.mnExcel, ToolStripItem), m.tsExcel))
+                    ' the copy that ExcelSaveSub saves in the temporary folder
+                    Dim xls = Directory.GetFiles(Path.GetTempPath(), "*.xls").Single(Function(p) File.GetLastWriteTime(p) >= before)
                     sheets.Add(File.ReadAllText(xls))
                 Next
                 m.ViewOpenSub(0)
@@ -271,6 +274,10 @@ Public Class OutputTests
         Assert.StartsWith("[２デイズビュー]", sheets(2))
         Assert.Matches(Today.ToString("MM/dd") & " \(.\)\t""alpha\t（am 9:00～）\r\n~~beta~~\r\ngamma\r\n", sheets(2))
         Assert.Matches(Today.AddDays(1).ToString("MM/dd") & " \(.\)\t""~~delta~~\r\nepsilon\t（pm 2:00～）\r\n", sheets(2))
+        ' the list view: a row a day, its entries in one cell
+        Assert.StartsWith("[リストビュー]", sheets(3))
+        Assert.Matches(Today.ToString("yyyy/MM/dd") & " \(.\)\t""alpha\t（am 9:00～）\r\n~~beta\t~~\r\ngamma\t\r\n""", sheets(3))
+        Assert.Matches(Today.AddDays(1).ToString("yyyy/MM/dd") & " \(.\)\t""~~delta\t~~\r\nepsilon\t（pm 2:00～）\r\n""", sheets(3))
     End Sub
 
     ''' <summary>Runs the export to this file as a user does (the save dialog answered with it); gives the dialog's three labels.</summary>

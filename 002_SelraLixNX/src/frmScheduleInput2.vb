@@ -52,7 +52,7 @@ Public Class frmScheduleInput2
         Dim ymd As Date = yyyymmdd(0, colIdx)
 
         If title = "" Then
-            MsgBox("スケジュールが入力されていません", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "徒然MyPlan.NX")
+            MsgBox("スケジュールが入力されていません", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground)
             Exit Sub
         End If
         If kickTimeMailSending() = True Then
