@@ -79,10 +79,6 @@ Public Class CalendarTests
     End Sub
 
     ''' <summary>Raises a control's protected On... event as the window system does.</summary>
-    Private Shared Sub Raise(c As Control, onName As String, e As EventArgs)
-        c.GetType().GetMethod(onName, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
-    End Sub
-
     ''' <summary>Left click below the entries of a day cell, types the text and presses Enter.</summary>
     Private Shared Sub TypeInto(cal As frmCalendar, g As DataGridView, text As String)
         Raise(g, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, g.Height - 5, 0))
@@ -94,7 +90,7 @@ Public Class CalendarTests
     ''' <summary>Clicks a menu or tool bar item as the mouse does: its strip's ItemClicked, then a menu closes
     ''' (Mono's PerformClick raises only the item's own Click).</summary>
     Private Shared Sub ClickItem(item As ToolStripItem)
-        Raise(item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
+        Ui.ClickItem(item)
         If TypeOf item.Owner Is ContextMenuStrip Then DirectCast(item.Owner, ContextMenuStrip).Close(ToolStripDropDownCloseReason.ItemClicked)
     End Sub
 

@@ -27,12 +27,6 @@ Public Class HolidayHelpTests
             grid, New Object() {New DataGridViewCellEventArgs(cell.ColumnIndex, cell.RowIndex)})
     End Sub
 
-    ''' <summary>A click on a toolbar button as the ToolStrip reports it (Mono's PerformClick does not raise ItemClicked).</summary>
-    Friend Shared Sub ToolClick(item As ToolStripItem)
-        GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(
-            item.Owner, New Object() {New ToolStripItemClickedEventArgs(item)})
-    End Sub
-
     ''' <summary>Clicks a day in frmHolidayMain's year calendar, turning to its year first.</summary>
     Private Shared Sub ClickDay(f As frmHolidayMain, d As Date)
         Do While f.Label2.Text <> d.Year & "年"
@@ -66,7 +60,7 @@ Public Class HolidayHelpTests
                                                                                                   hw.Option1.Checked = True
                                                                                                   hw.ComboBox1.SelectedIndex = dow
                                                                                                   Assert.True(hw.tsSave.Enabled)
-                                                                                                  ToolClick(hw.tsSave)
+                                                                                                  ClickItem(hw.tsSave)
                                                                                               End Sub)
                                                                   h.weekBtn.PerformClick()
                                                                   h.closeBtn.PerformClick()

@@ -130,7 +130,7 @@ Public Class ReminderTests
             ' opened from 補助機能→通知監視ビューア, then from the toolbar
             Dim lists As New List(Of String())
             StartTests.RunProgram(Sub(m)
-                                      For Each open As Action In {Sub() m.mnKickTimeViewer.PerformClick(), Sub() HolidayHelpTests.ToolClick(m.tsKickTimeViewer)}
+                                      For Each open As Action In {Sub() m.mnKickTimeViewer.PerformClick(), Sub() ClickItem(m.tsKickTimeViewer)}
                                           Ui.Answer("frmKickTime", Sub(f)
                                                                        Dim v = DirectCast(f, frmKickTime)
                                                                        lists.Add(v.ListView1.Items.Cast(Of ListViewItem)().Select(Function(it) String.Join("|", it.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(c) c.Text))).ToArray())

@@ -118,11 +118,6 @@ Public Class TransferTests
         Assert.Empty(wrong)
     End Sub
 
-    ''' <summary>A click on a tool button: Mono's PerformClick does not raise the tool strip's ItemClicked.</summary>
-    Private Shared Sub ClickTool(item As ToolStripItem)
-        GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(item.Owner, New Object() {New ToolStripItemClickedEventArgs(item)})
-    End Sub
 
     <Theory>
     <InlineData(True, False)>
@@ -206,7 +201,7 @@ Public Class TransferTests
                                             DirectCast(dialog, FolderBrowserDialog).SelectedPath = target
                                             Ui.Click("OK")(f)
                                         End Sub)
-                Ui.Answer("frmBackup", Sub(f) ClickTool(DirectCast(f, frmBackup).tsStart))
+                Ui.Answer("frmBackup", Sub(f) ClickItem(DirectCast(f, frmBackup).tsStart))
                 Reply("Yes", "削除してからバックアップを行ないます")
                 Reply("OK", "簡易バックアップが終了しました")
                 m.mnBackup.PerformClick()
@@ -214,16 +209,16 @@ Public Class TransferTests
 
                 ' a day is emptied; the next backup into the remembered folder replaces the copy
                 File.Delete(Path.Combine(root, gone))
-                Ui.Answer("frmBackup", Sub(f) ClickTool(DirectCast(f, frmBackup).tsStart))
+                Ui.Answer("frmBackup", Sub(f) ClickItem(DirectCast(f, frmBackup).tsStart))
                 Reply("Yes", target, "削除してからバックアップを行ないます")
                 Reply("OK", "簡易バックアップが終了しました")
-                ClickTool(m.tsBackup)
+                ClickItem(m.tsBackup)
                 ' refused, the copy stays as it is
-                Ui.Answer("frmBackup", Sub(f) ClickTool(DirectCast(f, frmBackup).tsStart))
+                Ui.Answer("frmBackup", Sub(f) ClickItem(DirectCast(f, frmBackup).tsStart))
                 Reply("No", "削除してからバックアップを行ないます")
                 Reply("OK", "バックアップを中止します")
                 Reply("OK", "バックアップをキャンセルしました")
-                ClickTool(m.tsBackup)
+                ClickItem(m.tsBackup)
             End Sub)
         Assert.True(firstCopy)
         Assert.True(File.Exists(Path.Combine(copy, days.Keys.First())))

@@ -63,6 +63,16 @@ Public Module Ui
         Next
     End Sub
 
+    ''' <summary>Raises a control's protected On... event method, as the framework does.</summary>
+    Public Sub Raise(c As Control, onName As String, e As EventArgs)
+        c.GetType().GetMethod(onName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>A click on a tool bar or menu item as its strip reports it (Mono's PerformClick raises only the item's own Click).</summary>
+    Public Sub ClickItem(item As ToolStripItem)
+        Raise(item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
+    End Sub
+
     Public Sub Pump(Optional ms As Integer = 200)
         Dim until = Date.Now.AddMilliseconds(ms)
         Do While Date.Now < until

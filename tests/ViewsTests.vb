@@ -75,17 +75,6 @@ Public Class ViewsTests
         Return String.Concat(Enumerable.Range(0, g.RowCount).Select(Function(r) CStr(g(col, r).Value)))
     End Function
 
-    ''' <summary>A click on a toolbar or menu item: Mono's PerformClick leaves out the strip's ItemClicked.</summary>
-    Private Shared Sub ClickItem(item As ToolStripItem)
-        GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(item.Owner, New Object() {New ToolStripItemClickedEventArgs(item)})
-    End Sub
-
-    Private Shared Sub Raise(c As Control, name As String, e As EventArgs)
-        c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {e.GetType()}, Nothing).
-            Invoke(c, New Object() {e})
-    End Sub
-
     ''' <summary>A left click on a cell, or a press there and a release on toRow; a row past the last
     ''' clicks the empty space below the rows. The point is where the grid's own HitTest finds the
     ''' row among those shown (Mono's cell rectangles are off for a scrolled grid).</summary>
