@@ -102,16 +102,8 @@ Public Class CalendarTests
 
     ''' <summary>Runs the program on the month view; a failed check inside ends the run and is thrown after it.</summary>
     Private Shared Sub Run(onCalendar As Action(Of frmMDIForm, frmCalendar))
-        Dim failure As Exception = Nothing
         StartTests.AnswerLicence()
-        StartTests.RunProgram(Sub(m)
-                                  Try
-                                      onCalendar(m, DirectCast(m.ActiveMdiChild, frmCalendar))
-                                  Catch ex As Exception
-                                      failure = ex
-                                  End Try
-                              End Sub)
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        StartTests.RunProgram(Sub(m) onCalendar(m, DirectCast(m.ActiveMdiChild, frmCalendar)))
         Assert.Equal(0, Ui.Pending)
     End Sub
 

@@ -72,18 +72,6 @@ Public Class ConfigurationTests
     End Function
 
     ''' <summary>Runs the program; a failure inside the window is thrown here (not left hanging in its message loop).</summary>
-    Private Shared Sub Run(onMain As Action(Of frmMDIForm), Optional args As String() = Nothing)
-        Dim failure As Exception = Nothing
-        StartTests.RunProgram(Sub(m)
-                                  Try
-                                      onMain(m)
-                                  Catch ex As Exception
-                                      failure = ex
-                                  End Try
-                              End Sub, args)
-        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
-    End Sub
-
     ''' <summary>環境設定→環境設定 (or the toolbar's button); onDialog acts on the modal dialog, which is then closed.</summary>
     Private Shared Sub OpenSettings(m As frmMDIForm, onDialog As Action(Of frmConfiguration), Optional viaToolbar As Boolean = False)
         Dim failure As Exception = Nothing
@@ -129,7 +117,7 @@ Public Class ConfigurationTests
         Dim root = NewStartRoot()
         StartTests.AnswerLicence()
         Ui.Seen.Clear()
-        Run(Sub(m) OpenSettings(m, Sub(c)
+        StartTests.RunProgram(Sub(m) OpenSettings(m, Sub(c)
                                        ' 基本設定: the current settings shown; no splash
                                        Assert.Equal(0, c.TabControl1.SelectedIndex)
                                        Assert.False(c.CheckBox1.Checked)
@@ -208,7 +196,7 @@ Public Class ConfigurationTests
                                   DirectCast(f, frmLogin).okBtn.PerformClick()
                               End Sub)
         Ui.Seen.Clear()
-        Run(Sub(m)
+        StartTests.RunProgram(Sub(m)
                 Assert.Equal(DayOfWeek.Monday, nFirstDate.DayOfWeek)
                 Assert.True(m.Timer1.Enabled)
                 OpenSettings(m, Sub(c)
@@ -257,7 +245,7 @@ Public Class ConfigurationTests
         Directory.CreateDirectory(asIs)
         StartTests.AnswerLicence()
         Ui.Seen.Clear()
-        Run(Sub(m) OpenSettings(m, Sub(c)
+        StartTests.RunProgram(Sub(m) OpenSettings(m, Sub(c)
                                        ' Yes: the data is copied, then used
                                        ChooseFolder(copyTo)
                                        c.rootBtn.PerformClick()
@@ -295,7 +283,7 @@ Public Class ConfigurationTests
         Dim root = NewStartRoot()
         Dim chosen = Color.FromArgb(&H12, &H34, &H56)
         StartTests.AnswerLicence()
-        Run(Sub(m) OpenSettings(m, Sub(c)
+        StartTests.RunProgram(Sub(m) OpenSettings(m, Sub(c)
                                        Dim before = c.Panel2.BackColor
                                        Ui.Answer("DialogForm", Sub(f)
                                                                    DirectCast(DialogOf(f), ColorDialog).Color = chosen
@@ -322,7 +310,7 @@ Public Class ConfigurationTests
         Dim root = NewStartRoot()
         StartTests.AnswerLicence()
         Ui.Seen.Clear()
-        Run(Sub(m) OpenSettings(m, Sub(c)
+        StartTests.RunProgram(Sub(m) OpenSettings(m, Sub(c)
                                        c.TabControl1.SelectedIndex = 2
                                        UserClick(c.CheckBox8)
                                        c.TextBox4.Text = "one"

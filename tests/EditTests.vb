@@ -130,16 +130,11 @@ Public Class EditTests
 
     ''' <summary>Runs the program; a failure inside the action is rethrown once the program has closed.</summary>
     Private Shared Sub Run(action As Action(Of frmMDIForm))
-        Dim failure As Exception = Nothing
-        StartTests.RunProgram(Sub(m)
-                                  Try
-                                      action(m)
-                                  Catch ex As Exception
-                                      failure = ex
-                                  End Try
-                              End Sub)
-        SaveSetting("SelraLix.NX", "Startup", "CurrentView", "0")
-        If failure IsNot Nothing Then Throw New Exception("in the program", failure)
+        Try
+            StartTests.RunProgram(action)
+        Finally
+            SaveSetting("SelraLix.NX", "Startup", "CurrentView", "0")
+        End Try
     End Sub
 
     ' Job 2: 「入力ダイアログを開く」 in the note view; a row is changed, one deleted, one added with a

@@ -67,20 +67,6 @@ Public Class StartJobsTests
         End Using
     End Sub
 
-    ''' <summary>StartTests.RunProgram, but a failed check closes the program and fails the test
-    ''' instead of leaving the window open.</summary>
-    Private Shared Sub Run(onMain As Action(Of frmMDIForm))
-        Dim failure As Exception = Nothing
-        StartTests.RunProgram(Sub(m)
-                                  Try
-                                      onMain(m)
-                                  Catch ex As Exception
-                                      failure = ex
-                                  End Try
-                              End Sub)
-        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
-    End Sub
-
     Private Shared Sub PumpUntil(cond As Func(Of Boolean))
         Dim until = Date.Now.AddSeconds(10)
         Do While Not cond() AndAlso Date.Now < until
@@ -105,7 +91,7 @@ Public Class StartJobsTests
                                   DirectCast(f, frmLogin).okBtn.PerformClick()
                               End Sub)
         Dim reached = False
-        Run(Sub(m) reached = True)
+        StartTests.RunProgram(Sub(m) reached = True)
         Assert.Equal(0, Ui.Pending)
         Assert.True(reached)
     End Sub
@@ -124,7 +110,7 @@ Public Class StartJobsTests
                           "</通知予定日時><予定時刻>am 9:00</予定時刻><予定内容>済み</予定内容><通知タイミング>5分前</通知タイミング><通知処理日時></通知処理日時></日付></予定通知Root>", Sjis)
         StartTests.AnswerLicence()
         Dim tomorrow = Today.AddDays(1)
-        Run(Sub(m)
+        StartTests.RunProgram(Sub(m)
                 ' an entry with a reminder, entered as the input dialog enters it (with its undo step)
                 PreUndoDataSaveSub(1, tomorrow)
                 ScheduleAddSub(tomorrow, "am 9:00", "", "会議", 0, "5分前", 0)
@@ -153,7 +139,7 @@ Public Class StartJobsTests
     Public Sub SecondStartShowsTheMessageOrRestoresTheWindowFromTheTray()
         NewRootWith("<Startup key=""taskTrayFlag"">True</Startup><Startup key=""taskTrayBaloon"">True</Startup>")
         StartTests.AnswerLicence()
-        WithWindowManager(Sub() Run(Sub(m)
+        WithWindowManager(Sub() StartTests.RunProgram(Sub(m)
                                         ' the window is showing: the second start only gets the message
                                         Ui.Answer("MessageBoxForm", Sub(f)
                                                                         Assert.Contains("既に起動されています。２重起動はできません", Ui.MessageText(f))
@@ -187,7 +173,7 @@ Public Class StartJobsTests
         StartTests.AnswerLicence()
         Dim calendarOpen As Func(Of Boolean) = Function() Application.OpenForms.OfType(Of frmDesktopCalendar)().Any(Function(f) f.Visible)
         Try
-            WithWindowManager(Sub() Run(Sub(m)
+            WithWindowManager(Sub() StartTests.RunProgram(Sub(m)
                                             m.WindowState = FormWindowState.Minimized
                                             PumpUntil(calendarOpen)
                                             Assert.False(m.Visible)
