@@ -21,24 +21,6 @@ Public Class CalendarTests
         Return root
     End Function
 
-    Private Shared Function DayFile(root As String, d As Date) As String
-        Return Path.Combine(root, d.ToString("yyyyMM"), d.ToString("yyyyMMdd") & ".dat")
-    End Function
-
-    ''' <summary>Writes a day file as jobs.md §4 gives it: records of title, color, time, tim2, kida, kanr.</summary>
-    Private Shared Sub WriteDay(root As String, d As Date, title As String, time1 As String)
-        Dim text = "##title" & vbCrLf & title & vbCrLf & "##color" & vbCrLf & "0" & vbCrLf & "##time" & vbCrLf & time1 & vbCrLf &
-                   "##tim2" & vbCrLf & vbCrLf & "##kida" & vbCrLf & vbCrLf & "##kanr" & vbCrLf & "0" & vbCrLf & vbCrLf
-        Directory.CreateDirectory(Path.GetDirectoryName(DayFile(root, d)))
-        File.WriteAllBytes(DayFile(root, d), SJis.GetBytes(text).Select(Function(b) CByte(b Xor 255)).ToArray())
-    End Sub
-
-    ''' <summary>The plain text of a day file, "" where there is none.</summary>
-    Private Shared Function ReadDay(root As String, d As Date) As String
-        If Not File.Exists(DayFile(root, d)) Then Return ""
-        Return SJis.GetString(File.ReadAllBytes(DayFile(root, d)).Select(Function(b) CByte(b Xor 255)).ToArray())
-    End Function
-
     ''' <summary>The value of one field of the n-th record of a day file.</summary>
     Private Shared Function Field(root As String, d As Date, n As Integer, name As String) As String
         Dim lines = ReadDay(root, d).Split(New String() {vbCrLf}, StringSplitOptions.None)
@@ -113,8 +95,8 @@ Public Class CalendarTests
     Public Sub MonthShowsTheDayFilesAndSteps(mondayFirst As Boolean)
         Dim root = NewData(mondayFirst)
         Dim d15 = New Date(Today.Year, Today.Month, 15)
-        WriteDay(root, d15, "会議", "am 9:00")
-        WriteDay(root, d15.AddMonths(1), "翌月の予定", "")
+        WriteDay(root, d15, "会議|am 9:00")
+        WriteDay(root, d15.AddMonths(1), "翌月の予定")
         Run(Sub(m, cal)
                 AssertMonth(cal, Today, mondayFirst)
                 Assert.Equal("○会議" & vbTab & "（am 9:00～）", Texts(Cell(cal, d15)))
@@ -136,7 +118,7 @@ Public Class CalendarTests
         Dim root = NewData(False)
         Dim d = New Date(Today.Year, Today.Month, 10)
         Dim d2 = d.AddDays(1)
-        WriteDay(root, d, "会議", "am 9:00")
+        WriteDay(root, d, "会議|am 9:00")
         Run(Sub(m, cal)
                 ' direct typing: a new entry below the others (entries sort by time & title)
                 TypeInto(cal, Cell(cal, d), "朝会")

@@ -26,24 +26,15 @@ Public Class EditTests
     End Sub
 
     Private Shared Function DayFile(d As Date) As String
-        Return Path.Combine(root, d.ToString("yyyyMM"), d.ToString("yyyyMMdd") & ".dat")
-    End Function
-
-    ' The data files are Shift_JIS with every byte XOR 255.
-    Private Shared Function Crypt(b As Byte()) As Byte()
-        Return b.Select(Function(x) CByte(x Xor 255)).ToArray
+        Return DayPath(root, d)
     End Function
 
     ''' <summary>Writes a day file; each entry is "title|start|end|class|reminder|done".</summary>
     Private Shared Sub WriteDay(d As Date, ParamArray entries() As String)
-        Dim sb As New StringBuilder
-        For Each en In entries
-            Dim f = en.Split("|"c)
-            sb.Append("##title" & vbCrLf & f(0) & vbCrLf & "##color" & vbCrLf & f(3) & vbCrLf & "##time" & vbCrLf & f(1) & vbCrLf &
-                      "##tim2" & vbCrLf & f(2) & vbCrLf & "##kida" & vbCrLf & f(4) & vbCrLf & "##kanr" & vbCrLf & f(5) & vbCrLf & vbCrLf)
-        Next
-        Directory.CreateDirectory(Path.GetDirectoryName(DayFile(d)))
-        File.WriteAllBytes(DayFile(d), Crypt(SJis.GetBytes(sb.ToString)))
+        WriteCoded(DayFile(d), String.Concat(entries.Select(Function(en)
+                                                                Dim f = en.Split("|"c)
+                                                                Return Record(f(0), f(1), f(2), f(3), f(4), f(5))
+                                                            End Function)))
     End Sub
 
     ''' <summary>Reads a day file back as "title|start|end|class|reminder|done" lines joined by ";".</summary>

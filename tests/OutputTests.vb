@@ -23,26 +23,6 @@ Public Class OutputTests
         Return root
     End Function
 
-    Private Shared Sub WriteCrypt(file As String, text As String)
-        Directory.CreateDirectory(Path.GetDirectoryName(file))
-        Dim b = SJis.GetBytes(text)
-        For i = 0 To b.Length - 1
-            b(i) = b(i) Xor CByte(255)
-        Next
-        IO.File.WriteAllBytes(file, b)
-    End Sub
-
-    ''' <summary>A day file of entries "title|start|end|done".</summary>
-    Private Shared Sub WriteDay(root As String, d As Date, ParamArray entries As String())
-        Dim sb As New StringBuilder
-        For Each en In entries
-            Dim f = (en & "|||").Split("|"c)
-            sb.Append("##title" & vbCrLf & f(0) & vbCrLf & "##color" & vbCrLf & "0" & vbCrLf & "##time" & vbCrLf & f(1) & vbCrLf &
-                      "##tim2" & vbCrLf & f(2) & vbCrLf & "##kida" & vbCrLf & vbCrLf & "##kanr" & vbCrLf & If(f(3) = "", "0", f(3)) & vbCrLf & vbCrLf)
-        Next
-        WriteCrypt(Path.Combine(root, d.ToString("yyyyMM"), d.ToString("yyyyMMdd") & ".dat"), sb.ToString())
-    End Sub
-
     ''' <summary>A user's click on a tool or menu item (under Mono PerformClick raises only Click, not ItemClicked).</summary>
     Private Shared Sub ClickItem(item As ToolStripItem)
         Dim args = New Object() {New ToolStripItemClickedEventArgs(item)}
@@ -312,7 +292,7 @@ Public Class OutputTests
         Dim older = New Date(Today.Year - 1, 3, 9)
         WriteDay(root, Today, "alpha|am 9:00|am 10:00", "beta|||1", "gamma")
         WriteDay(root, older, "予定|pm 2:00")
-        WriteCrypt(Path.Combine(root, "todoDataFile.dat"),
+        WriteCoded(Path.Combine(root, "todoDataFile.dat"),
                    "00000" & vbTab & "26/12/01" & vbTab & "todo one" & vbTab & "0" & vbTab & "0" & vbTab & "0" & vbCrLf &
                    "00001" & vbTab & "26/12/02" & vbTab & "やること" & vbTab & "0" & vbTab & "1" & vbTab & "0")
         Dim outFile = Path.Combine(root, "export.txt")

@@ -36,22 +36,13 @@ Public Class ReminderTests
         Return If(t.Hour < 12, "am", "pm") & (t.Hour Mod 12).ToString().PadLeft(2) & ":" & t.ToString("mm")
     End Function
 
-    ''' <summary>One entry in a day file (Shift_JIS, every byte XOR 0xFF).</summary>
-    Private Shared Sub WriteDay(root As String, d As Date, title As String, time As String)
-        Dim text = "##title" & vbCrLf & title & vbCrLf & "##color" & vbCrLf & "0" & vbCrLf & "##time" & vbCrLf & time & vbCrLf &
-                   "##tim2" & vbCrLf & vbCrLf & "##kida" & vbCrLf & vbCrLf & "##kanr" & vbCrLf & "0" & vbCrLf & vbCrLf
-        Directory.CreateDirectory(Path.Combine(root, d.ToString("yyyyMM")))
-        File.WriteAllBytes(Path.Combine(root, d.ToString("yyyyMM"), d.ToString("yyyyMMdd") & ".dat"),
-                           SJis.GetBytes(text).Select(Function(b) CByte(b Xor 255)).ToArray())
-    End Sub
-
     ''' <summary>An entry for today one minute ahead, away from the end of a minute and of the day.</summary>
     Private Shared Function EntryInAMinute(root As String, title As String) As Date
         Do While Now.Second >= 50 OrElse Now.ToString("HHmm") >= "2358"
             Threading.Thread.Sleep(1000)
         Loop
         Dim t = Now.AddMinutes(1)
-        WriteDay(root, Today, title, AmPm(t))
+        WriteDay(root, Today, title & "|" & AmPm(t))
         Return t
     End Function
 

@@ -21,17 +21,14 @@ Public Class StartJobsTests
         Return root
     End Function
 
-    ''' <summary>A day file: Shift_JIS with every byte XOR 0xFF.</summary>
+    ''' <summary>A day file of this plain text.</summary>
     Private Shared Sub WriteDay(root As String, d As Date, text As String)
-        Dim dir = Path.Combine(root, d.ToString("yyyyMM"))
-        Directory.CreateDirectory(dir)
-        File.WriteAllBytes(Path.Combine(dir, d.ToString("yyyyMMdd") & ".dat"), Sjis.GetBytes(text).Select(Function(b) CByte(b Xor 255)).ToArray())
+        WriteCoded(DayPath(root, d), text)
     End Sub
 
+    ''' <summary>The plain text of a day file, Nothing where there is none.</summary>
     Private Shared Function ReadDay(root As String, d As Date) As String
-        Dim f = Path.Combine(root, d.ToString("yyyyMM"), d.ToString("yyyyMMdd") & ".dat")
-        If Not File.Exists(f) Then Return Nothing
-        Return Sjis.GetString(File.ReadAllBytes(f).Select(Function(b) CByte(b Xor 255)).ToArray())
+        Return If(File.Exists(DayPath(root, d)), DayFiles.ReadDay(root, d), Nothing)
     End Function
 
     Private Shared Function Entry(title As String) As String

@@ -29,9 +29,7 @@ Public Class TransferTests
 
     ''' <summary>A day file as the program writes it: Shift_JIS, every byte XOR 0xFF.</summary>
     Private Shared Function DayFile(title As String) As Byte()
-        Dim text = "##title" & vbCrLf & title & vbCrLf & "##color" & vbCrLf & "1" & vbCrLf & "##time" & vbCrLf & "am 9:00" & vbCrLf &
-                   "##tim2" & vbCrLf & vbCrLf & "##kida" & vbCrLf & vbCrLf & "##kanr" & vbCrLf & "0" & vbCrLf & vbCrLf
-        Return Sjis.GetBytes(text).Select(Function(b) CByte(b Xor 255)).ToArray()
+        Return Crypt(SJis.GetBytes(Record(title, "am 9:00", "", "1", "", "0")))
     End Function
 
     ''' <summary>A new data folder with this year's day off and two day files (relative path → bytes).</summary>

@@ -16,33 +16,9 @@ Public Class ViewsTests
         Return root
     End Function
 
-    Private Shared Function DayPath(root As String, d As Date) As String
-        Return Path.Combine(root, d.ToString("yyyyMM"), d.ToString("yyyyMMdd") & ".dat")
-    End Function
-
-    Private Shared Function Crypt(b As Byte()) As Byte()
-        Return b.Select(Function(x) CByte(x Xor 255)).ToArray()
-    End Function
-
-    ''' <summary>Writes a day file: each entry is "title|start|end|done".</summary>
-    Private Shared Sub WriteDay(root As String, d As Date, ParamArray entries As String())
-        Dim s = ""
-        For Each en In entries
-            Dim p = (en & "|||").Split("|"c)
-            s &= "##title" & vbCrLf & p(0) & vbCrLf & "##color" & vbCrLf & "0" & vbCrLf & "##time" & vbCrLf & p(1) & vbCrLf &
-                 "##tim2" & vbCrLf & p(2) & vbCrLf & "##kida" & vbCrLf & vbCrLf & "##kanr" & vbCrLf & If(p(3) = "", "0", p(3)) & vbCrLf & vbCrLf
-        Next
-        Directory.CreateDirectory(Path.GetDirectoryName(DayPath(root, d)))
-        File.WriteAllBytes(DayPath(root, d), Crypt(SJis.GetBytes(s)))
-    End Sub
-
-    Private Shared Function DayText(root As String, d As Date) As String
-        Return If(File.Exists(DayPath(root, d)), SJis.GetString(Crypt(File.ReadAllBytes(DayPath(root, d)))), "")
-    End Function
-
     ''' <summary>The titles of a day file, in file order.</summary>
     Private Shared Function Titles(root As String, d As Date) As String()
-        Dim lines = DayText(root, d).Split(New String() {vbCrLf}, StringSplitOptions.None)
+        Dim lines = ReadDay(root, d).Split(New String() {vbCrLf}, StringSplitOptions.None)
         Return Enumerable.Range(0, lines.Length - 1).Where(Function(i) lines(i) = "##title").Select(Function(i) lines(i + 1)).ToArray()
     End Function
 
@@ -206,7 +182,7 @@ Public Class ViewsTests
                      ClickCell(tv.DataGridView1, t + 1, 4, 5)
                      Type(tv.TextBox1, "朝", ChrW(13))
                      Assert.Equal({"朝", "今日", "ノート"}, Titles(root, Today))
-                     Assert.Contains("##time" & vbCrLf & "am 1:00" & vbCrLf & "##tim2" & vbCrLf & "am 1:30", DayText(root, Today))
+                     Assert.Contains("##time" & vbCrLf & "am 1:00" & vbCrLf & "##tim2" & vbCrLf & "am 1:30", ReadDay(root, Today))
                      ClickCell(tv.DataGridView1, t + 1, 13)
                      Assert.Equal("今日", tv.TextBox1.Text)
                      Type(tv.TextBox1, "取消", ChrW(27))
@@ -264,7 +240,7 @@ Public Class ViewsTests
                      Assert.Equal({"未", "既存"}, Titles(root, Today.AddDays(1)))
                      menu(dv.csAllCopy2)
                      Assert.Equal({"済", "未", "未", "既存"}, Titles(root, Today.AddDays(1)))
-                     Assert.StartsWith("##title" & vbCrLf & "済" & vbCrLf & "##color" & vbCrLf & "0" & vbCrLf & "##time" & vbCrLf & "am 9:00" & vbCrLf & "##tim2" & vbCrLf & vbCrLf & "##kida" & vbCrLf & vbCrLf & "##kanr" & vbCrLf & "1" & vbCrLf, DayText(root, Today.AddDays(1)))
+                     Assert.StartsWith("##title" & vbCrLf & "済" & vbCrLf & "##color" & vbCrLf & "0" & vbCrLf & "##time" & vbCrLf & "am 9:00" & vbCrLf & "##tim2" & vbCrLf & vbCrLf & "##kida" & vbCrLf & vbCrLf & "##kanr" & vbCrLf & "1" & vbCrLf, ReadDay(root, Today.AddDays(1)))
                      Assert.Equal(4, dv.DGView1(1).RowCount)
                      Assert.Equal({"済", "未"}, Titles(root, Today))
                  End Sub)
