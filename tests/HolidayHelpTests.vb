@@ -129,6 +129,10 @@ Public Class HolidayHelpTests
                                   Ui.Answer("frmAbout1", Sub(f)
                                                              Dim a = DirectCast(f, frmAbout1)
                                                              Assert.Contains("【お支払いについて】", a.Label2.Text)
+                                                             ' the text's mailto link, clicked, goes to HtmlLinkClicked, which cannot open it here
+                                                             ' (Mono's RichTextBox detects http and www links only, so the event is raised as Windows' RichEdit raises it)
+                                                             Ui.Answer("MessageBoxForm", Ui.Click("OK"))
+                                                             Ui.Raise(a.Label2, "OnLinkClicked", New LinkClickedEventArgs(Text.RegularExpressions.Regex.Match(a.Label2.Text, "mailto:\S+").Value))
                                                              Ui.Answer("MessageBoxForm", Ui.Click("OK"))
                                                              a.copyBtn.PerformClick()
                                                              Assert.Equal(a.Label1.Text & vbCrLf & vbCrLf & a.Label2.Text, Clipboard.GetText())
@@ -145,5 +149,6 @@ Public Class HolidayHelpTests
         Assert.Equal(0, Ui.Pending)
         ' name, version and copyright of the entry assembly (SelraLixNX.exe when the program runs, the runner here)
         Assert.Matches("^.+\|バージョン \d+\.\d+\.\d+\.\d+\|.+$", about2)
+        Assert.Contains(Ui.Seen, Function(s) s.Contains("ファイルを開くことができません") AndAlso s.Contains("mailto:author@mail.example"))
     End Sub
 End Class

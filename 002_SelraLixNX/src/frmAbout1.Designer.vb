@@ -31,7 +31,7 @@ Partial Class frmAbout1
         Me.Image1 = New System.Windows.Forms.PictureBox
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.Label1 = New System.Windows.Forms.Label
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.RichTextBox
         CType(Me.Image1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -110,6 +110,9 @@ Partial Class frmAbout1
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(521, 276)
         Me.Label2.TabIndex = 19
+        Me.Label2.ReadOnly = True
+        Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.Label2.BackColor = System.Drawing.SystemColors.Control
         Me.Label2.Text = "Label2"
         '
         'frmAbout1
@@ -141,5 +144,5 @@ Partial Class frmAbout1
     Public WithEvents Image1 As System.Windows.Forms.PictureBox
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.RichTextBox
 End Class

@@ -52,7 +52,7 @@ Public Class frmAbout1
         Me.Location = New System.Drawing.Point(Me.LocationX, Me.LocationY)
     End Sub
 
-    Private Sub RichTextBox1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs)
+    Private Sub RichTextBox1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles Label2.LinkClicked
         Dim HtmlLinkClicked As New LorraRia.HtmlLinkClicked
         HtmlLinkClicked.g(e.LinkText)
         HtmlLinkClicked = Nothing
