@@ -22,6 +22,9 @@ Partial Friend Class frmMDIForm
 
 
     Private Sub MDIForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono lays out the MdiClient of an AutoSize MDI container at a small size of its own
+        ' (100x70 or less), so that the views sit hidden in a corner: AutoSize is off there.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Me.AutoSize = False
         'ステータスバーの背景色を設定
         Me.StatusStrip1.BackColor = Color.Transparent
 
