@@ -247,6 +247,19 @@ Public Class ViewsTests
     End Sub
 
     <Fact>
+    Public Sub TwoDaysStepRepaintsTheDaysHeaders()
+        NewData()
+        Start(4, Sub(m)
+                     ' empty days: only the headers change, which Mono repaints on no call of its own
+                     Dim g = DirectCast(m.ActiveMdiChild, frm2Days).DGView1(1)
+                     Dim repainted As New List(Of Rectangle)
+                     AddHandler g.Invalidated, Sub(s, e) repainted.Add(e.InvalidRect)
+                     DirectCast(m.ActiveMdiChild, frm2Days).NextBtn.PerformClick()
+                     Assert.Contains(repainted, Function(r) r.Contains(g.GetCellDisplayRectangle(0, -1, False)))
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TypingInTheToDoPaneWritesTheToDoFileWithTabs()
         Dim root = NewData()
         Dim split = GetSetting("SelraLix.NX", "Startup", "MDISplitter", "")

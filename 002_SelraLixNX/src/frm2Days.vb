@@ -590,6 +590,8 @@ Friend Class frm2Days
                 DGView1(kCount)(0, lCount).Style.ForeColor = IIf(sKickDataTbl(lCount) = "", Color.Black, Color.Red)
 
             Next
+            ' Mono repaints neither the changed header text nor the changed rows by itself.
+            DGView1(kCount).Invalidate()
         Next
 
         For kCount = 0 To DGView1.GetUpperBound(0)
