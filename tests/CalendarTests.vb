@@ -114,6 +114,27 @@ Public Class CalendarTests
     End Sub
 
     <Fact>
+    Public Sub TheViewsAreaFillsTheMainWindowBetweenItsBars()
+        NewData(False)
+        Run(Sub(m, cal)
+                Dim client = m.Controls.OfType(Of MdiClient).Single()
+                Assert.Equal(New Rectangle(0, m.ToolStrip1.Bottom, m.ClientSize.Width, m.StatusStrip1.Top - m.ToolStrip1.Bottom), client.Bounds)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SmallCalendarsShareTheirWidthAmongTheSevenDays()
+        NewData(False)
+        Run(Sub(m, cal)
+                For Each g In {cal.DataGridView4, cal.DataGridView5}
+                    Dim widths = g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Width).ToArray()
+                    Assert.Equal(1, widths.Distinct().Count())
+                    Assert.InRange(widths.Sum(), g.ClientSize.Width - 7, g.ClientSize.Width + 7)
+                Next
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EntriesEditedInACellAreWrittenAndUndone()
         Dim root = NewData(False)
         Dim d = New Date(Today.Year, Today.Month, 10)
