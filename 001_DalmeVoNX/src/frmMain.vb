@@ -248,6 +248,8 @@ Public Class frmMain
             DataGridView1(i).ShowCellToolTips = False
             Me.Controls.Add(DataGridView1(i))
 
+            ' Mono drops the values set in a grid's new row (days 29 to 31), so there is none.
+            DataGridView1(i).AllowUserToAddRows = False
             '行数
             DataGridView1(i).RowCount = 5
             '列数
@@ -258,17 +260,18 @@ Public Class frmMain
             DataGridView1(i).ScrollBars = ScrollBars.None
             '列ヘッダを非表示にする
             DataGridView1(i).ColumnHeadersVisible = False
-
-            '列幅の設定
-            For k As Integer = 0 To DataGridView1(i).ColumnCount - 1
-                '列幅をDataGridViewのサイズに合わせて自動調整する
-                DataGridView1(i).Columns(k).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
-                ' Equal weights split the width evenly across the seven columns.
-                DataGridView1(i).Columns(k).FillWeight = 10
-            Next k
-
             '行ヘッダを非表示にする
             DataGridView1(i).RowHeadersVisible = False
+
+            '列幅の設定
+            ' Mono shares the width out only when a column's AutoSizeMode is set, by the weights and
+            ' row header of that moment: so the row header is hidden and each weight set before it.
+            For k As Integer = 0 To DataGridView1(i).ColumnCount - 1
+                ' Equal weights split the width evenly across the seven columns.
+                DataGridView1(i).Columns(k).FillWeight = 10
+                '列幅をDataGridViewのサイズに合わせて自動調整する
+                DataGridView1(i).Columns(k).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+            Next k
 
             'セルのフォントを小さくする
             DataGridView1(i).RowsDefaultCellStyle.Font = New Font("Arial", 9)

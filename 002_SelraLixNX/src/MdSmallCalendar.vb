@@ -36,8 +36,10 @@ Module MdSmallCalendar
         ' One weekday header row plus five week rows hold the 35 date cells, indexed 0 to 34
         ' elsewhere.
         DGView.RowCount = 6
-        DGView.ColumnCount = 7
+        ' Fill is set before the columns are added: Mono shares the width out as columns are
+        ' added, but not when Fill is set on the columns already there.
         DGView.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
+        DGView.ColumnCount = 7
         DGView.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.None
 
         For ii As Integer = 0 To DGView.RowCount - 1
