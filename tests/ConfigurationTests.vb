@@ -136,6 +136,7 @@ Public Class ConfigurationTests
                                        c.ClassTextBox_0.Text = "会議"
                                        c.tekiBtn.PerformClick()
                                        Assert.Equal(DayOfWeek.Monday, nFirstDate.DayOfWeek)
+                                       Assert.EndsWith("月", CStr(DirectCast(m.ActiveMdiChild, frmCalendar).DGView1(0).Columns(0).HeaderCell.Value))
                                        Assert.Equal(10, timeviewCols)
                                        Assert.Equal(3, deleteTukiSu)
                                        Assert.Equal("会議", classIdText(0))

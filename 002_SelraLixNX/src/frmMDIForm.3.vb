@@ -759,6 +759,8 @@ Partial Friend Class frmMDIForm
 
             Me.ActiveMdiChild.Close()
             '子フォームを閉じる
+            ' Mono ignores Close while a modal dialog is open (環境設定's 適用), so the view is disposed.
+            If Me.ActiveMdiChild IsNot Nothing Then Me.ActiveMdiChild.Dispose()
         End If
 
         CurrentView = view
