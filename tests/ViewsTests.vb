@@ -99,6 +99,9 @@ Public Class ViewsTests
                      Assert.Equal("○前月" & vbTab, n.DGView1(m1.DayOfWeek)(0, 0).Value)
                      n.NextMBtn.PerformClick() : Ui.Pump(500)
                      Assert.Equal(1, Shown(CInt(m1.AddMonths(1).DayOfWeek)).Day)
+                     n.NextW1Btn.PerformClick() : Ui.Pump(500)       ' a spread from mid-month
+                     n.NextMBtn.PerformClick() : Ui.Pump(500)
+                     Assert.Equal(m1.AddMonths(2), Shown(CInt(m1.AddMonths(2).DayOfWeek)))
                      n.HomeBtn.PerformClick() : Ui.Pump(500)
                      Assert.Equal(wk, Shown(0))
                      n.NextW2Btn.PerformClick() : Ui.Pump(500)

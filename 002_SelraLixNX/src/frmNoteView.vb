@@ -308,7 +308,7 @@ Friend Class frmNoteView
         '        4=前月へ戻る  5=翌月へ進む
         '        6=現在の月へ
 
-        Dim ParaFirstDate1, ParaFirstDate2 As Integer
+        Dim ParaFirstDate1 As Integer
         Dim TmpDate As Date
 
         Select Case para
@@ -338,12 +338,9 @@ Friend Class frmNoteView
                 nFirstDate = TmpDate.AddDays(-ParaFirstDate1)
 
             Case 5          '翌月に進む
-                ' When the first shown day is the 1st, the next month is one month ahead.
-                ' Otherwise the first shown day belongs to the month before the one the view
-                ' presents, so two months are added. Example: the first shown day is the 29th of
-                ' month M, so the target is the 1st of M+2.
-                ParaFirstDate2 = IIf(DateAndTime.Day(yyyymmdd(0, 0)) = 1, 1, 2)
-                TmpDate = DateAdd(DateInterval.Month, ParaFirstDate2, yyyymmdd(0, 0))
+                ' Counts from the last shown day (index 13), as 前月に戻る does. The target is the
+                ' 1st of the month after the month that day falls in.
+                TmpDate = DateAdd(DateInterval.Month, 1, yyyymmdd(0, 13))
                 ParaFirstDate1 = IIf(weekFlag = False, Weekday(CDate(TmpDate.ToString("yyyy/MM/") & "01"), FirstDayOfWeek.Sunday) - 1, IIf(Weekday(CDate(TmpDate.ToString("yyyy/MM/") & "01"), FirstDayOfWeek.Sunday) = 1, 6, Weekday(CDate(TmpDate.ToString("yyyy/MM/") & "01"), FirstDayOfWeek.Sunday) - 2))
                 nFirstDate = CDate(TmpDate.ToString("yyyy/MM/") & "01").AddDays(-ParaFirstDate1)
 
