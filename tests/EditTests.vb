@@ -282,15 +282,19 @@ Public Class EditTests
         Finish()
     End Sub
 
-    ' Job 7: the time view's own grid: an entry moved to another day and hour, then its end dragged.
+    ' Job 7: the time view's own grid: an entry moved to another day and hour, then its end dragged;
+    ' an untimed entry dropped on its own day's untimed list stays.
     <Fact>
     Public Sub TimeViewDragMovesAndResizesAnEntry()
         Prepare(2)
-        WriteDay(Today, "E|am 9:00|am10:00|0||0")
+        WriteDay(Today, "E|am 9:00|am10:00|0||0", "U|||0||0")
         Dim dayY As Date
         Run(Sub(m)
                 Dim g = DirectCast(m.ActiveMdiChild, frmTimeView).DataGridView1
                 Dim colX = Idx(Today) + 1, colY = If(colX < timeviewCols, colX + 1, colX - 1)
+                ' the untimed entry onto its own day's untimed list: nothing changes
+                Dim u = DirectCast(m.ActiveMdiChild, frmTimeView).DGView1(colX - 1)
+                Drag(u, CellCentre(u, 0, 0), u, CellCentre(u, 0, 0))
                 dayY = yyyymmdd(0, colY - 1)
                 ' the entry (rows 36-39) to the other day at 14:00
                 Drag(g, CellCentre(g, colX, 37), g, CellCentre(g, colY, 56))
@@ -298,7 +302,7 @@ Public Class EditTests
                 Dim r = g.GetCellDisplayRectangle(colY, 59, False)
                 Drag(g, New Point(r.X + r.Width \ 2, r.Bottom - 2), g, CellCentre(g, colY, 63))
             End Sub)
-        Assert.Equal("", ReadDay(Today))
+        Assert.Equal("U|||0||0", ReadDay(Today))
         Assert.Equal("E|pm 2:00|pm 4:00|0||0", ReadDay(dayY))
         Finish()
     End Sub

@@ -43,6 +43,9 @@ Partial Friend Class frmTimeView
                 Call DragDataDeleteSub(CType(sender, DataGridView), DGIdx)
                 disp7Sub2(1)
             End If
+        ElseIf dragTag = "8888" Then
+            ' An untimed entry dropped on its own day's list: nothing changes.
+            DragDropResetSub()
         Else
             ' The first two tag digits hold the entry number plus one, so subtracting 1 gives the
             ' entry index. An empty cell ("00") gives -1.
