@@ -74,8 +74,12 @@ Public Class StartJobsTests
     <Fact>
     Public Sub LoginRefusesAWrongPasswordAndLetsTheRightOneIn()
         NewRootWith("<Startup key=""loginFlag"">True</Startup><Startup key=""Password"">pass1</Startup>")
+        ' both dialogs are disposed once answered (under Mono an undisposed one crashed the exit in its finalizer)
+        Dim dialogs As New List(Of Form)
+        Ui.Answer("frmLicense", AddressOf dialogs.Add)
         StartTests.AnswerLicence()
         Ui.Answer("frmLogin", Sub(f)
+                                  dialogs.Add(f)
                                   DirectCast(f, frmLogin).TextBox1.Text = "wrong"
                                   DirectCast(f, frmLogin).okBtn.PerformClick()
                               End Sub)
@@ -91,6 +95,24 @@ Public Class StartJobsTests
         StartTests.RunProgram(Sub(m) reached = True)
         Assert.Equal(0, Ui.Pending)
         Assert.True(reached)
+        Assert.Equal(2, dialogs.Count)
+        Assert.All(dialogs, Sub(f) Assert.True(f.IsDisposed, f.Name))
+    End Sub
+
+    <Fact>
+    Public Sub LicenceDialogShowsItsWholeText()
+        NewRootWith("")
+        Dim needed, shown As Integer
+        Ui.Answer("frmLicense", Sub(f)
+                                    Dim l = DirectCast(f, frmLicense).Label1
+                                    needed = TextRenderer.MeasureText(l.Text, l.Font, New Size(l.Width, 0), TextFormatFlags.WordBreak).Height
+                                    shown = l.Height
+                                End Sub)
+        StartTests.AnswerLicence()
+        StartTests.RunProgram(Sub(m)
+                              End Sub)
+        Assert.Equal(0, Ui.Pending)
+        Assert.InRange(needed, 1, shown)
     End Sub
 
     <Fact>

@@ -19,8 +19,8 @@ Partial Class frmLicense
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(12, 12)
-        Me.Label1.Size = New System.Drawing.Size(330, 48)
+        Me.Label1.Location = New System.Drawing.Point(12, 9)
+        Me.Label1.Size = New System.Drawing.Size(330, 54)
         Me.Label1.Text = "このソフトはライセンスが登録されていません。" & vbCrLf & "ライセンスキーをお持ちの方は入力して「登録」をクリックして下さい。"
         '
         'TextBox1

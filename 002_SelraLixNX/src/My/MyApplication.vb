@@ -123,12 +123,16 @@ Partial Friend Class MyApplication
         holidayFileInitializeSub()
         kickTimeFileInitializeSub()
 
+        ' Both dialogs are disposed once answered: under Mono the finalizer of an undisposed form
+        ' lays out its font and owner after the program has ended, and the exit crashes.
         If LicensekeyCheckFunction() = False Then
             frmLicense.ShowDialog()
+            frmLicense.Dispose()
         End If
 
         If loginFlag = True Then
             frmLogin.ShowDialog()
+            frmLogin.Dispose()
         End If
 
         If cmdLne = "" Then
