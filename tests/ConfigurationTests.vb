@@ -279,6 +279,23 @@ Public Class ConfigurationTests
     End Sub
 
     <Fact>
+    Public Sub LongBackupFolderIsShownShortenedAndSavedWhole()
+        NewStartRoot()
+        Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "bk_" & Guid.NewGuid().ToString("N"), "バックアップ先_" & New String("x"c, 60))).FullName
+        StartTests.AnswerLicence()
+        StartTests.RunProgram(Sub(m) OpenSettings(m, Sub(c)
+                                       UserClick(c.CheckBox6)
+                                       ChooseFolder(folder)
+                                       c.SelBtn.PerformClick()
+                                       Assert.Contains("...", c.TextBox15.Text)
+                                       Answer("OK")    ' a refusal would take this answer
+                                       c.tekiBtn.PerformClick()
+                                       Assert.Equal(1, Ui.Pending)
+                                   End Sub))
+        Assert.Equal(folder, GetSetting("SelraLix.NX", "Startup", "BackupRootFolder"))
+    End Sub
+
+    <Fact>
     Public Sub ColourChosenIsTakenAndCancelKeepsTheOld()
         Dim root = NewStartRoot()
         Dim chosen = Color.FromArgb(&H12, &H34, &H56)

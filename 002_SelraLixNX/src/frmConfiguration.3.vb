@@ -188,7 +188,7 @@ Partial Friend Class frmConfiguration
             If TextBox15.Text = "" Then
                 MsgBox("バックアップ先フォルダを指定して下さい", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "徒然MyPlan.NX")
                 abortFlag = True
-            ElseIf Not System.IO.Directory.Exists(TextBox15.Text) Then
+            ElseIf Not System.IO.Directory.Exists(BackupRootFolder) Then
                 MsgBox("存在しないバックアップ先フォルダです", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "徒然MyPlan.NX")
                 abortFlag = True
             End If
@@ -264,7 +264,7 @@ Partial Friend Class frmConfiguration
             SaveRegInfo("Startup", "LastModifiedDateTime", Now.ToString)
 
             SaveSetting("SelraLix.NX", "Startup", "BackupFlag", CheckBox6.Checked)
-            SaveSetting("SelraLix.NX", "Startup", "BackupRootFolder", TextBox15.Text)
+            SaveSetting("SelraLix.NX", "Startup", "BackupRootFolder", BackupRootFolder)
             SaveSetting("SelraLix.NX", "Startup", "BkupLoop", ComboBox6.Text)
 
             ' Switching to the new data folder happens after the writes above and before
