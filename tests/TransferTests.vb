@@ -184,6 +184,20 @@ Public Class TransferTests
     End Sub
 
     <Fact>
+    Public Sub ExitPromptNamesTheServerWhenNetworkSavingWasSwitchedOnMeanwhile()
+        Dim root As String = Nothing
+        NewData(root)
+        Dim uri = "ftp://127.0.0.1:" & FreePort()
+        Run(Sub(m)
+                ' 環境設定→ﾈｯﾄﾜｰｸ保存 switched on and applied (tekiyoSub5 saves, then reads the settings back)
+                NetSettings(uri, "secret", True, False)
+                RegistryGetSub()
+                Reply("Yes", "ダウンロードしたものではありません")
+                Reply("No", "終了時にデータを " & uri & " に保存する")
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SimpleBackupCopiesTheDataAndAsksBeforeReplacingIt()
         Dim root As String = Nothing
         Dim days = NewData(root)

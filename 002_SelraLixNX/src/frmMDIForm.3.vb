@@ -54,7 +54,7 @@ Partial Friend Class frmMDIForm
 
                 Case vbYes
                     Select Case If(Module1.nwUploadPauseSw, vbYes, _
-                                  MsgBox("終了時にデータを " & ftpUrl & " に保存するよう指定されています。実行しますか？" _
+                                  MsgBox("終了時にデータを " & nwURI & " に保存するよう指定されています。実行しますか？" _
                                        & vbCrLf & vbCrLf _
                                        & "アップロード中は徒然MyPlan.NXを操作しないで下さい。", _
                                        MsgBoxStyle.Question Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.OkCancel Or _
