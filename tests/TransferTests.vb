@@ -262,6 +262,25 @@ Public Class TransferTests
     End Sub
 
     <Fact>
+    Public Sub RemovableMediaCopiesGoIntoTheDrivesRootFolderAndBack()
+        Dim root As String = Nothing
+        Dim days = NewData(root)
+        ' a drive mounted at a folder, as /media/usb
+        Dim usb = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "usb_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim copied As Boolean
+        Run(Sub(m)
+                m.CopyToUSBSub(usb, False, "MyPlan_Folder_CopyToUSB")
+                copied = SameDays(days, Path.Combine(usb, "MyPlan_Folder_CopyToUSB"))
+                File.Delete(Path.Combine(root, days.Keys.First()))
+                Using f As New frmCopyFromUSB
+                    f.CopyFromUSBFunction(usb, False)
+                End Using
+            End Sub)
+        Assert.True(copied)
+        Assert.True(SameDays(days, root))
+    End Sub
+
+    <Fact>
     Public Sub RemovableMediaFormsReportNoDrive()
         Dim root As String = Nothing
         NewData(root)

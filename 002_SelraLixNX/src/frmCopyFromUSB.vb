@@ -7,6 +7,8 @@ Public Class frmCopyFromUSB
     Dim LoadSw As Boolean = False
     Dim LocationX As Integer
     Dim LocationY As Integer
+    ' The root folder of each listed drive ("E:\", or a mount point such as /media/usb), by list index.
+    Dim DriveRoots As New List(Of String)
 
 
     ''' <summary>
@@ -34,12 +36,13 @@ Public Class frmCopyFromUSB
             'コンボボックスのリストに追加
             If driveInfo.DriveType = DriveType.Removable Then
 
+                DriveRoots.Add(driveInfo.RootDirectory.FullName)
                 Try
                     ' Reading VolumeLabel can throw, for example on a drive with no medium, so the
-                    ' item then falls back to the bare drive letter.
-                    ComboBox2.Items.Add(driveInfo.Name.Substring(0, 1) & ":  " & driveInfo.VolumeLabel)
+                    ' item then falls back to the bare drive name.
+                    ComboBox2.Items.Add(driveInfo.Name.TrimEnd("\"c) & "  " & driveInfo.VolumeLabel)
                 Catch ex As Exception
-                    ComboBox2.Items.Add(driveInfo.Name.Substring(0, 1) & ":")
+                    ComboBox2.Items.Add(driveInfo.Name.TrimEnd("\"c))
                 End Try
             End If
         Next driveInfo
@@ -89,9 +92,8 @@ Public Class frmCopyFromUSB
     Private Sub ToolStrip1_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ToolStrip1.ItemClicked
         Select Case e.ClickedItem.Name
             Case "tsStart"
-                ' Every combo item starts with the drive letter, so the first character is passed
-                ' on as the drive.
-                If CopyFromUSBFunction(ComboBox2.Text.Substring(0, 1), CheckBox7.Checked) Then
+                ' The chosen item's drive root is passed on as the drive.
+                If CopyFromUSBFunction(DriveRoots(ComboBox2.SelectedIndex), CheckBox7.Checked) Then
                     ' When ejecting was requested, the removal dialog takes the place of the
                     ' completion message.
                     If CheckBox7.Checked = False Then
@@ -105,13 +107,13 @@ Public Class frmCopyFromUSB
     End Sub
 
     ''' <summary>
-    ''' Copies the data folder from the given drive letter into MyPlanPath. Returns True only when
+    ''' Copies the data folder from the given drive's root folder into MyPlanPath. Returns True only when
     ''' the copy step was reached, and False when the overlap check fails or the user cancels a
     ''' retry prompt.
     ''' </summary>
     Public Function CopyFromUSBFunction(ByVal USBDriveChar As String, ByVal EjectFlag As Boolean) As Boolean
         'コピー先がルートフォルダと同じであれば何もしない
-        Dim USBPath As String = USBDriveChar & ":\MyPlan_Folder_CopyToUSB"
+        Dim USBPath As String = Path.Combine(USBDriveChar, "MyPlan_Folder_CopyToUSB")
 
         If IsSameParentPathFunction(USBPath, MyPlanPath) = False Then
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor

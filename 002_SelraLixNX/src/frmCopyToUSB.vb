@@ -3,6 +3,8 @@
 ''' </summary>
 Friend Class frmCopyToUSB
     Private LoadSw As Boolean = False
+    ' The root folder of each listed drive ("E:\", or a mount point such as /media/usb), by list index.
+    Private DriveRoots As New List(Of String)
     Private LocationX, LocationY As Integer
     Public WriteOnly Property LocationXLink() As Integer
         Set(ByVal Value As Integer)
@@ -22,12 +24,13 @@ Friend Class frmCopyToUSB
         'リムーバル媒体をコンボボックスに取得
         For Each RemovableDrive In System.IO.DriveInfo.GetDrives
             If RemovableDrive.DriveType = System.IO.DriveType.Removable Then
+                DriveRoots.Add(RemovableDrive.RootDirectory.FullName)
                 Try
-                    ' VolumeLabel can throw when a drive is not ready, and then only the drive
-                    ' letter is listed.
-                    ComboBox2.Items.Add(RemovableDrive.Name.Substring(0, 1) + ":  " + RemovableDrive.VolumeLabel)
+                    ' VolumeLabel can throw when a drive is not ready, and then only the drive's
+                    ' name is listed.
+                    ComboBox2.Items.Add(RemovableDrive.Name.TrimEnd("\"c) + "  " + RemovableDrive.VolumeLabel)
                 Catch ex As Exception
-                    ComboBox2.Items.Add(RemovableDrive.Name.Substring(0, 1) + ":")
+                    ComboBox2.Items.Add(RemovableDrive.Name.TrimEnd("\"c))
                 End Try
             End If
         Next
@@ -81,9 +84,8 @@ Friend Class frmCopyToUSB
         ItemName = e.ClickedItem.Name
         Select Case ItemName
             Case "tsStart"      'コピーを開始する場合
-                ' Every list entry starts with the drive letter, so the first character is taken
-                ' as the target drive.
-                Dim CopyResult As Boolean = frmMDIForm.CopyToUSBSub(ComboBox2.Text.Substring(0, 1), CheckBox7.Checked, "MyPlan_Folder_CopyToUSB")
+                ' The chosen entry's drive root is the target drive.
+                Dim CopyResult As Boolean = frmMDIForm.CopyToUSBSub(DriveRoots(ComboBox2.SelectedIndex), CheckBox7.Checked, "MyPlan_Folder_CopyToUSB")
                 ' The completion message is shown only when the removal dialog option is off.
                 If CopyResult = True And CheckBox7.Checked = False Then
                     MsgBox("リムーバル媒体へのコピーが終了しました" _

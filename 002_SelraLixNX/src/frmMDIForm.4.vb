@@ -16,7 +16,8 @@ Partial Class frmMDIForm
 
         Dim USBDrivePlusFolder As String
         'フォルダコピー
-        USBDrivePlusFolder = USBDriveChar & ":\" & FolderName
+        ' USBDriveChar is the drive's root folder: "E:\", or a mount point such as /media/usb.
+        USBDrivePlusFolder = Path.Combine(USBDriveChar, FolderName)
 
 
 
