@@ -184,6 +184,20 @@ Public Class TransferTests
     End Sub
 
     <Fact>
+    Public Sub ExitPromptNamesTheServerWhenNetworkSavingWasSwitchedOnMeanwhile()
+        Dim root As String = Nothing
+        NewData(root)
+        Dim uri = "ftp://127.0.0.1:" & FreePort()
+        Run(Sub(m)
+                ' 環境設定→ﾈｯﾄﾜｰｸ保存 switched on and applied (tekiyoSub5 saves, then reads the settings back)
+                NetSettings(uri, "secret", True, False)
+                RegistryGetSub()
+                Reply("Yes", "ダウンロードしたものではありません")
+                Reply("No", "終了時にデータを " & uri & " に保存する")
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SimpleBackupCopiesTheDataAndAsksBeforeReplacingIt()
         Dim root As String = Nothing
         Dim days = NewData(root)
@@ -245,6 +259,25 @@ Public Class TransferTests
         Assert.Matches("^MyPlanBackup\d{8}_\d{6}$", made)
         Assert.Equal({"MyPlanBackup20240201_090000", "keep"}, left.Where(Function(n) n <> made).OrderBy(Function(n) n, StringComparer.Ordinal))
         Assert.True(SameDays(days, Path.Combine(backups, made)))
+    End Sub
+
+    <Fact>
+    Public Sub RemovableMediaCopiesGoIntoTheDrivesRootFolderAndBack()
+        Dim root As String = Nothing
+        Dim days = NewData(root)
+        ' a drive mounted at a folder, as /media/usb
+        Dim usb = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "usb_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim copied As Boolean
+        Run(Sub(m)
+                m.CopyToUSBSub(usb, False, "MyPlan_Folder_CopyToUSB")
+                copied = SameDays(days, Path.Combine(usb, "MyPlan_Folder_CopyToUSB"))
+                File.Delete(Path.Combine(root, days.Keys.First()))
+                Using f As New frmCopyFromUSB
+                    f.CopyFromUSBFunction(usb, False)
+                End Using
+            End Sub)
+        Assert.True(copied)
+        Assert.True(SameDays(days, root))
     End Sub
 
     <Fact>
