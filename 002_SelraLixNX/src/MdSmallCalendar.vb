@@ -352,6 +352,8 @@ Module MdSmallCalendar
         csDGView.Item(csColIdx, csRowIdx).Style.BackColor = csBackColorSave
     End Sub
     Private Sub SmallContextMenuStrip_ItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles SmallContextMenuStrip.ItemClicked
+        ' Mono leaves the menu drawn over the dialog that its item opens, so it is closed first.
+        SmallContextMenuStrip.Close()
         Select Case CurrentView
             Case 0      '月表示
                 ' Dispatch is by Name, so these strings must match the names set in

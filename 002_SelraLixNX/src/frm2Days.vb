@@ -299,6 +299,8 @@ Friend Class frm2Days
                 csOpenFlag = False
                 Call reDisp2DaysSub()    '当日の色クラスを消す
             Case "csInput2"
+                ' Mono leaves the menu drawn over the dialog that its item opens, so it is closed first.
+                ContextMenuStrip1.Close()
                 Call InputDialogOpenSub(SplitContainer1.Panel1.PointToScreen(New Point(0, 0)), 1, csDateIdx)
                 csOpenFlag = False
                 Call reDisp2DaysSub()

@@ -272,6 +272,8 @@ Public Class frmCalendar
                 Call reFreshSub()     'スケジュール表示
 
             Case "csInput31"
+                ' Mono leaves the menu drawn over the dialog that its item opens, so it is closed first.
+                ContextMenuStrip1.Close()
                 csDGView.BorderStyle = BorderStyle.FixedSingle
                 InputDialogOpenSub(SplitContainer1.Panel1.PointToScreen(New Point(0, 0)), 1, csDateIdx)
                 csDGView.BorderStyle = BorderStyle.None

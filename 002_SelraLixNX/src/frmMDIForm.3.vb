@@ -333,6 +333,8 @@ Partial Friend Class frmMDIForm
 
             Case "mnPrint"
                 '●印刷
+                ' Mono leaves the menu drawn over the dialog that its item opens, so it is hidden first.
+                mnFile.HideDropDown()
                 Dim frmPrint As New frmPrint
                 frmPrint.ShowDialog()
                 frmPrint.Dispose()
@@ -409,6 +411,8 @@ Partial Friend Class frmMDIForm
         ' Dialogs are placed 60 pixels below the owning top-level menu item. For example, if that
         ' item maps to screen point (420, 200), the dialog gets X 420 and Y 260.
         Dim point = Me.PointToScreen(New Point(e.ClickedItem.OwnerItem.Bounds.X, e.ClickedItem.OwnerItem.Bounds.Y))
+        ' Mono leaves the menu drawn over the dialog that its item opens, so it is hidden first.
+        mnHojyo.HideDropDown()
 
         Select Case e.ClickedItem.Name
 
@@ -553,6 +557,8 @@ Partial Friend Class frmMDIForm
                ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnTool.DropDownItemClicked
 
         Dim point = Me.PointToScreen(New Point(e.ClickedItem.OwnerItem.Bounds.X, e.ClickedItem.OwnerItem.Bounds.Y))
+        ' Mono leaves the menu drawn over the dialog that its item opens, so it is hidden first.
+        mnTool.HideDropDown()
 
         Select Case e.ClickedItem.Name
 
@@ -583,6 +589,8 @@ Partial Friend Class frmMDIForm
                ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles mnHelp.DropDownItemClicked
 
         Dim point = Me.PointToScreen(New Point(e.ClickedItem.OwnerItem.Bounds.X, e.ClickedItem.OwnerItem.Bounds.Y))
+        ' Mono leaves the menu drawn over the dialog that its item opens, so it is hidden first.
+        mnHelp.HideDropDown()
 
         Select Case e.ClickedItem.Name
 

@@ -504,6 +504,8 @@ Friend Class frmNoteView
                 Call reDisp14Sub()     'スケジュール表示
 
             Case "csInput14"
+                ' Mono leaves the menu drawn over the dialog that its item opens, so it is closed first.
+                ContextMenuStrip1.Close()
                 ' The border marks the day being edited while the dialog is open.
                 csDGView.BorderStyle = BorderStyle.FixedSingle
                 InputDialogOpenSub(Panel1.PointToScreen(New Point(0, 0)), 1, csDateIdx)

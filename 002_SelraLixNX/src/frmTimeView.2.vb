@@ -373,6 +373,8 @@ Partial Friend Class frmTimeView
                 disp7Sub2(1)
 
             Case "csInput7"
+                ' Mono leaves the menu drawn over the dialog that its item opens, so it is closed first.
+                ContextMenuStrip1.Close()
                 ' With no selected cells, the clicked row is used as both the start and end row.
                 If DataGridView1.SelectedCells.Count = 0 Then
                     InputEngineSub2(csColIdx, csRowIdx, DataGridView1.PointToScreen(csTimeCursorPosition), csRowIdx, csRowIdx) ' 入力エンジン
