@@ -375,8 +375,9 @@ Partial Friend Class frmTimeView
             Case "csInput7"
                 ' Mono leaves the menu drawn over the dialog that its item opens, so it is closed first.
                 ContextMenuStrip1.Close()
-                ' With no selected cells, the clicked row is used as both the start and end row.
-                If DataGridView1.SelectedCells.Count = 0 Then
+                ' With no selected cells, or a click outside the range last dragged (a right click
+                ' leaves that range as it was), the clicked row is used as both the start and end row.
+                If DataGridView1.SelectedCells.Count = 0 OrElse csColIdx <> selStartCol OrElse csRowIdx < Math.Min(selStartRow, selEndRow) OrElse csRowIdx > Math.Max(selStartRow, selEndRow) Then
                     InputEngineSub2(csColIdx, csRowIdx, DataGridView1.PointToScreen(csTimeCursorPosition), csRowIdx, csRowIdx) ' 入力エンジン
                 Else
                     InputEngineSub2(csColIdx, csRowIdx, DataGridView1.PointToScreen(csTimeCursorPosition), selStartRow, selEndRow) ' 入力エンジン
