@@ -116,6 +116,10 @@ Friend Class frmScheduleInput
     Private Sub doSaveSub()
         Dim i As Integer
 
+        ' A click on 保存 does not leave the cell, and Mono commits no edit while the cell is typed
+        ' in or picked (see EditingControl_TextChanged), so the pending edit is committed first.
+        DataGridView1.EndEdit()
+
         For i = 0 To DataGridView1.RowCount - 1
             ' With loose typing, an empty cell (Nothing) also compares equal to "". Any row with a
             ' time or reminder but no text stops the save.
@@ -211,6 +215,19 @@ Friend Class frmScheduleInput
                 DataGridView1.CommitEdit(DataGridViewDataErrorContexts.Commit)
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Mono raises no CurrentCellDirtyStateChanged while a cell is typed in or picked, so the
+    ''' editing control's own TextChanged enables 保存 once its text differs from the cell's value.
+    ''' </summary>
+    Private Sub DataGridView1_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
+        RemoveHandler e.Control.TextChanged, AddressOf EditingControl_TextChanged
+        AddHandler e.Control.TextChanged, AddressOf EditingControl_TextChanged
+    End Sub
+
+    Private Sub EditingControl_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If LoadSw AndAlso sender.Text <> DataGridView1.CurrentCell.Value Then tsSave.Enabled = True
     End Sub
 
     Private Sub DataGridView1_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
