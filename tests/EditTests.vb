@@ -191,6 +191,30 @@ Public Class EditTests
         Finish()
     End Sub
 
+    ' Job 2: a title typed as the only change, its cell not left before 保存 (Mono commits no
+    ' edit as it is typed): 保存 is enabled and saves it.
+    <Fact>
+    Public Sub InputDialogSavesTheCellBeingTyped()
+        Prepare(1)
+        Dim day = Today.AddDays(7)
+        WriteDay(day, "A|am 9:00|am10:00|0||0")
+        Run(Sub(m)
+                Dim nv = DirectCast(m.ActiveMdiChild, frmNoteView)
+                Ui.Answer("frmScheduleInput", Sub(f)
+                                                  Dim s = DirectCast(f, frmScheduleInput), d = s.DataGridView1
+                                                  d.CurrentCell = d(3, 0)
+                                                  d.BeginEdit(False)
+                                                  d.EditingControl.Text = "A2"
+                                                  Click(s.tsSave)
+                                                  If Not s.tsSave.Enabled Then s.Close()      ' 保存 left disabled: closed unsaved
+                                              End Sub)
+                RightClick(nv.DGView1(Idx(day)), 0, 0)
+                Click(nv.csInput14)
+            End Sub)
+        Assert.Equal("A2|am 9:00|am10:00|0||0", ReadDay(day))
+        Finish()
+    End Sub
+
     ' Job 3: a range 9:00-10:00 dragged in the time view, then 「入力」 of its menu (frmScheduleInput2).
     <Fact>
     Public Sub TimeRangeInputWritesOneEntry()
@@ -210,6 +234,52 @@ Public Class EditTests
                 Click(tv.csInput7)
             End Sub)
         Assert.Equal("会議|am 9:00|am10:00|0||0", ReadDay(Today))
+        Finish()
+    End Sub
+
+    ' Job 3: after a drag over 2:00-3:00, 「入力」 on the cell of 4:00 takes that cell's quarter hour.
+    <Fact>
+    Public Sub TimeInputOnACellOutsideTheLastDragTakesThatCell()
+        Prepare(2)
+        Run(Sub(m)
+                Dim tv = DirectCast(m.ActiveMdiChild, frmTimeView)
+                Dim g = tv.DataGridView1
+                Dim col = Idx(Today) + 1
+                Mouse(g, "Down", MouseButtons.Left, CellCentre(g, col, 8))
+                Mouse(g, "Move", MouseButtons.Left, CellCentre(g, col, 11))
+                Ui.Answer("frmScheduleInput2", Sub(f)
+                                                   DirectCast(f, frmScheduleInput2).TextBox1.Text = "茶"
+                                                   DirectCast(f, frmScheduleInput2).OKBtn.PerformClick()
+                                               End Sub)
+                RightClick(g, col, 16)
+                Click(tv.csInput7)
+            End Sub)
+        Assert.Equal("茶|am 4:00|am 4:15|0||0", ReadDay(Today))
+        Finish()
+    End Sub
+
+    ' Job 5 and 22: a menu is hidden before the dialog that its item opens (Mono left it drawn over
+    ' the dialog, where it took the dialog's clicks).
+    <Fact>
+    Public Sub MenusAreHiddenBeforeTheDialogsTheyOpen()
+        Prepare(1)
+        Dim shown As New List(Of Boolean)
+        Run(Sub(m)
+                Dim nv = DirectCast(m.ActiveMdiChild, frmNoteView)
+                Ui.Answer("frmBackup", Sub(f)
+                                           shown.Add(m.mnHojyo.DropDown.Visible)
+                                           f.Close()
+                                       End Sub)
+                ClickSub(m.mnHojyo, "mnBackup")
+                Ui.Answer("frmScheduleInput", Sub(f)
+                                                  shown.Add(nv.ContextMenuStrip1.Visible)
+                                                  f.Close()
+                                              End Sub)
+                Dim g = nv.DGView1(0)
+                Mouse(g, "Down", MouseButtons.Right, New Point(20, g.Height - 5))
+                Click(nv.csInput14)
+            End Sub)
+        Assert.Equal({False, False}, shown)
         Finish()
     End Sub
 
