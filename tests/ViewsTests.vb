@@ -255,6 +255,8 @@ Public Class ViewsTests
         Start(4, Sub(m)
                      ' empty days: only the headers change, which Mono repaints on no call of its own
                      Dim g = DirectCast(m.ActiveMdiChild, frm2Days).DGView1(1)
+                     ' the two days share the width
+                     Assert.InRange(g.Width - DirectCast(m.ActiveMdiChild, frm2Days).DGView1(0).Width, -3, 3)
                      Dim repainted As New List(Of Rectangle)
                      AddHandler g.Invalidated, Sub(s, e) repainted.Add(e.InvalidRect)
                      DirectCast(m.ActiveMdiChild, frm2Days).NextBtn.PerformClick()

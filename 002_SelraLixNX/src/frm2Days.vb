@@ -497,6 +497,11 @@ Friend Class frm2Days
                 .ClearSelection()
             End With
         Next
+        ' Mono shares the width among all seven column styles of the designer, not the two columns,
+        ' so the first day got a seventh of it; the styles beyond the columns are dropped.
+        Do While Me.TableLayoutPanel1.ColumnStyles.Count > Me.TableLayoutPanel1.ColumnCount
+            Me.TableLayoutPanel1.ColumnStyles.RemoveAt(Me.TableLayoutPanel1.ColumnCount)
+        Loop
 
     End Sub
     Private Sub DataGridViewInitSub1(ByRef DGView As DataGridView)
