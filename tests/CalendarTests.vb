@@ -174,4 +174,16 @@ Public Class CalendarTests
                 Assert.Equal("○定例会議" & vbTab & "（am 9:00～）|○資料作成" & vbTab, Texts(Cell(cal, d)))
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ADayShowsItsToolTipWhenThePointerRestsOnIt()
+        NewData(False)
+        Run(Sub(m, cal)
+                ' a day's tooltip pops up, titled with its date (the day under the pointer of the
+                ' display may come first; under Mono it pops up in an MDI child only with ShowAlways)
+                Raise(cal.DGView1(10), "OnMouseEnter", EventArgs.Empty)
+                Ui.Pump(1500)
+                Assert.Matches("^\d{4}/\d{1,2}/\d{1,2}$", cal.ToolTip1.ToolTipTitle)
+            End Sub)
+    End Sub
 End Class

@@ -25,6 +25,7 @@ Friend Class frm2Days
         Call YobiSetSub()
 
         ToolTip1.Active = True
+        ToolTip1.ShowAlways = True   ' Mono pops a tooltip in an MDI child up only with ShowAlways
         ToolTip1.IsBalloon = True                       'バルーン型ヒントとする
         ToolTip1.AutoPopDelay = 10000                   '自動消去の時間を10秒にする
         ToolTip1.ToolTipIcon = ToolTipIcon.Info         '標準アイコンをi（情報）とする

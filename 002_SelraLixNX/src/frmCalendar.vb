@@ -34,6 +34,7 @@ Public Class frmCalendar
         TodoDGView.ImeMode = Windows.Forms.ImeMode.On
 
         ToolTip1.Active = True
+        ToolTip1.ShowAlways = True   ' Mono pops a tooltip in an MDI child up only with ShowAlways
         ToolTip1.IsBalloon = True
         ToolTip1.AutoPopDelay = 10000             '1000=1秒*10=10秒間
         ToolTip1.ToolTipIcon = ToolTipIcon.Info

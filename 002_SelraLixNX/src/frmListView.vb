@@ -31,6 +31,7 @@ Friend Class frmListView
         FirstRowIdx2 = 0
         '           ツールチップの設定
         Me.ToolTip1.Active = True
+        Me.ToolTip1.ShowAlways = True   ' Mono pops a tooltip in an MDI child up only with ShowAlways
         Me.ToolTip1.IsBalloon = True
         Me.ToolTip1.AutoPopDelay = 10000
         Me.ToolTip1.ToolTipIcon = ToolTipIcon.Info

@@ -31,6 +31,7 @@ Partial Friend Class frmTimeView
         SplitContainer1.BackColor = BaseMiddleColor2
 
         ToolTip1.Active = True
+        ToolTip1.ShowAlways = True   ' Mono pops a tooltip in an MDI child up only with ShowAlways
         ToolTip1.IsBalloon = True
         ToolTip1.AutoPopDelay = 10000 ' 見えている時間(ミリ秒)
         ToolTip1.ToolTipIcon = ToolTipIcon.Info
