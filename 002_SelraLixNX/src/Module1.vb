@@ -423,6 +423,10 @@ Module Module1
                 DGView.Item(ColIdx, RowIdx).Style.Font = New Font(DGView.RowsDefaultCellStyle.Font, intFont.Style Or FontStyle.Strikeout)
             End If
         End If
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            RemoveHandler DGView.RowPostPaint, AddressOf MonoStrikeoutPaint
+            AddHandler DGView.RowPostPaint, AddressOf MonoStrikeoutPaint
+        End If
         If DGView Is TodoDGView Then
 
             Dim intFont2 As Font = DGView.Item(0, RowIdx).Style.Font
@@ -434,6 +438,27 @@ Module Module1
 
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Mono's grid draws a font's Strikeout only on a text that it cuts short: on one that fits, the
+    ''' line is drawn here, once the row is painted.
+    ''' </summary>
+    Private Sub MonoStrikeoutPaint(ByVal sender As Object, ByVal e As DataGridViewRowPostPaintEventArgs)
+        Dim g As DataGridView = sender
+        Dim x As Integer = e.RowBounds.Left + IIf(g.RowHeadersVisible, g.RowHeadersWidth, 0)
+        For Each col As DataGridViewColumn In g.Columns
+            If Not col.Visible Then Continue For
+            Dim st As DataGridViewCellStyle = g(col.Index, e.RowIndex).InheritedStyle
+            Dim w As Integer = TextRenderer.MeasureText(CStr(g(col.Index, e.RowIndex).FormattedValue), st.Font).Width
+            If st.Font.Strikeout AndAlso w <= col.Width - st.Padding.Horizontal - 4 Then
+                Dim y As Integer = e.RowBounds.Top + (e.RowBounds.Height + st.Padding.Top - st.Padding.Bottom) \ 2
+                Using pn As New Pen(st.ForeColor)
+                    e.Graphics.DrawLine(pn, x + st.Padding.Left + 2, y, x + st.Padding.Left + w - 2, y)
+                End Using
+            End If
+            x += col.Width
+        Next
     End Sub
 
     ''' <summary>
