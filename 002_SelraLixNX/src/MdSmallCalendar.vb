@@ -52,6 +52,8 @@ Module MdSmallCalendar
         '＜曜日行の設定＞
         DGView.Rows(0).DefaultCellStyle.BackColor = BaseMiddleColor2
         DGView.Rows(0).DefaultCellStyle.Font = New Font("メイリオ", 8)
+        ' Mono draws no text in a cell lower than one line of its font: 8 pt is taller than the row.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then DGView.Rows(0).DefaultCellStyle.Font = New Font("メイリオ", 7)
         '＜グリッドの線＞
         DGView.CellBorderStyle = DataGridViewCellBorderStyle.None      '罫線の型(なし)
         DGView.GridColor = Color.FromArgb(170, 170, 170)            '罫線の色指定

@@ -267,6 +267,8 @@ Module Md日時未定Schedule
             TodoDGView.Item(1, rowIdx).Style.BackColor = Color.Beige
         Else
             TodoDGView.AutoResizeRow(rowIdx, DataGridViewAutoSizeRowMode.AllCells)
+            ' Mono sizes the row without its padding and then draws no text lower than a line.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then TodoDGView.Rows(rowIdx).Height = TodoDGView.RowsDefaultCellStyle.Font.Height + 16
             TodoDGView.Item(0, rowIdx).Style.BackColor = classIDColorSet(CInt(TodoDGView.Item(2, rowIdx).Value))
             TodoDGView.Item(1, rowIdx).Style.BackColor = classIDColorSet(CInt(TodoDGView.Item(2, rowIdx).Value))
         End If

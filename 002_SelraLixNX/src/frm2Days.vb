@@ -527,6 +527,8 @@ Friend Class frm2Days
         DGView.Columns(0).DefaultCellStyle.WrapMode = DataGridViewTriState.True
         DGView.RowsDefaultCellStyle.Font = New Font(fontName, fontSize2Days)
         DGView.Columns(0).DefaultCellStyle.Padding = New Padding(2, 1, 0, 1)
+        ' Mono does not grow the rows to their text (nor the padding) and draws no text lower than a line.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then DGView.RowTemplate.MinimumHeight = DGView.RowsDefaultCellStyle.Font.Height + 6
 
     End Sub
     Public Sub Date2InitSub()

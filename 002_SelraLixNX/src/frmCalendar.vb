@@ -26,6 +26,11 @@ Public Class frmCalendar
         Panel3.Visible = False
         Panel4.Visible = False
         OnePointButton.Visible = False
+        ' Mono keeps a button's text 4 px inside its edges and draws none lower than a line: the
+        ' 24 px step buttons get 2 px of that back at top and bottom.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            For Each b As Button In {BackMBtn, HomeBtn, NextMBtn} : b.Padding = New Padding(0, -2, 0, -2) : Next
+        End If
 
         Me.ControlBox = False
         Me.WindowState = FormWindowState.Maximized

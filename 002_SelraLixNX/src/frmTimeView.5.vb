@@ -373,6 +373,13 @@ Partial Friend Class frmTimeView
     Private Sub PaintPartSub(ByVal e As DataGridViewCellPaintingEventArgs, _
             ByVal PaintPartsBool As DataGridViewPaintParts)
         Dim PP As DataGridViewPaintParts = e.PaintParts And PaintPartsBool
+        ' Mono draws no text in a cell lower than one line of its font (a quarter-hour row is), so
+        ' there the title is drawn here, cut at the cell's edges as Windows does.
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso e.CellBounds.Height - 2 < e.CellStyle.Font.Height Then
+            e.Paint(e.ClipBounds, PP And Not DataGridViewPaintParts.ContentForeground)
+            If (PP And DataGridViewPaintParts.ContentForeground) <> 0 Then TextRenderer.DrawText(e.Graphics, CStr(e.FormattedValue), e.CellStyle.Font, e.CellBounds, e.CellStyle.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+            Exit Sub
+        End If
         e.Paint(e.ClipBounds, PP)
     End Sub
 
