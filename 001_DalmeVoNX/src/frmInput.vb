@@ -36,6 +36,11 @@ Public Class frmInput
         MMDD = tukiSave.ToString("00") & "/" & hiSave.ToString("00")
 
         Label1.Text = tukiSave & " / " & hiSave
+        ' Mono draws no label or button text lower than a line: the date, the title and the 削除
+        ' buttons get 3 px of their height back at top and bottom.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            For Each c As Control In {Label1, Label2, clearBtn_0, clearBtn_1, clearBtn_2, clearBtn_3, clearBtn_4} : c.Padding = New Padding(0, -3, 0, -3) : Next
+        End If
 
         '***コントロール配列への登録***************************************************
         Call controlArrayDefineSub()

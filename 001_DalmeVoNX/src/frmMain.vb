@@ -224,6 +224,8 @@ Public Class frmMain
             yyLabel(i).TextAlign = ContentAlignment.MiddleCenter
             ff = New FontFamily("Times New Roman")
             yyLabel(i).Font = New Font(ff, 10, FontStyle.Bold Or FontStyle.Italic)
+            ' Mono draws no label text lower than a line: the 16 px month labels get 2 px of it back.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then yyLabel(i).Padding = New Padding(0, -2, 0, -2)
             yyLabel(i).Visible = True
         Next i
 
