@@ -169,6 +169,31 @@ Public Class EditTests
         Finish()
     End Sub
 
+    ' Job 2: the reminder dropdown's items are as high as the cell's font, so that Mono draws them.
+    <Fact>
+    Public Sub InputDialogReminderItemsAreAsHighAsTheirFont()
+        Prepare(1)
+        Dim day = Today.AddDays(7)
+        WriteDay(day, "A|am 9:00|am10:00|0||0")
+        Dim item = 0, font = 0
+        Run(Sub(m)
+                Dim nv = DirectCast(m.ActiveMdiChild, frmNoteView)
+                Ui.Answer("frmScheduleInput", Sub(f)
+                                                  Dim d = DirectCast(f, frmScheduleInput).DataGridView1
+                                                  d.CurrentCell = d(5, 0)
+                                                  d.BeginEdit(True)
+                                                  item = DirectCast(d.EditingControl, ComboBox).ItemHeight
+                                                  font = d.CurrentCell.InheritedStyle.Font.Height
+                                                  d.CancelEdit()
+                                                  Click(DirectCast(f, frmScheduleInput).tsClose)
+                                              End Sub)
+                RightClick(nv.DGView1(Idx(day)), 0, 0)
+                Click(nv.csInput14)
+            End Sub)
+        Assert.True(item >= font, item & " < " & font)
+        Finish()
+    End Sub
+
     ' Job 2: deleting the only row empties the day (the file and its reminder go).
     <Fact>
     Public Sub InputDialogEmptiesADayWhoseRowsAreAllDeleted()
