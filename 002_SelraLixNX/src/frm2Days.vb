@@ -25,6 +25,7 @@ Friend Class frm2Days
         Call YobiSetSub()
 
         ToolTip1.Active = True
+        ToolTip1.ShowAlways = True   ' Mono pops a tooltip in an MDI child up only with ShowAlways
         ToolTip1.IsBalloon = True                       'バルーン型ヒントとする
         ToolTip1.AutoPopDelay = 10000                   '自動消去の時間を10秒にする
         ToolTip1.ToolTipIcon = ToolTipIcon.Info         '標準アイコンをi（情報）とする
@@ -533,6 +534,8 @@ Friend Class frm2Days
         DGView.Columns(0).DefaultCellStyle.WrapMode = DataGridViewTriState.True
         DGView.RowsDefaultCellStyle.Font = New Font(fontName, fontSize2Days)
         DGView.Columns(0).DefaultCellStyle.Padding = New Padding(2, 1, 0, 1)
+        ' Mono does not grow the rows to their text (nor the padding) and draws no text lower than a line.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then DGView.RowTemplate.MinimumHeight = DGView.RowsDefaultCellStyle.Font.Height + 6
 
     End Sub
     Public Sub Date2InitSub()

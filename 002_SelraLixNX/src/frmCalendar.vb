@@ -26,6 +26,11 @@ Public Class frmCalendar
         Panel3.Visible = False
         Panel4.Visible = False
         OnePointButton.Visible = False
+        ' Mono keeps a button's text 4 px inside its edges and draws none lower than a line: the
+        ' 24 px step buttons get 2 px of that back at top and bottom.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            For Each b As Button In {BackMBtn, HomeBtn, NextMBtn} : b.Padding = New Padding(0, -2, 0, -2) : Next
+        End If
 
         Me.ControlBox = False
         Me.WindowState = FormWindowState.Maximized
@@ -34,6 +39,7 @@ Public Class frmCalendar
         TodoDGView.ImeMode = Windows.Forms.ImeMode.On
 
         ToolTip1.Active = True
+        ToolTip1.ShowAlways = True   ' Mono pops a tooltip in an MDI child up only with ShowAlways
         ToolTip1.IsBalloon = True
         ToolTip1.AutoPopDelay = 10000             '1000=1秒*10=10秒間
         ToolTip1.ToolTipIcon = ToolTipIcon.Info
