@@ -37,11 +37,6 @@ Friend Class frmScheduleInput
         AddHandler MyBase.MouseDown, AddressOf frmScheduleInput2_MouseDown
     End Sub
 
-    ' Mono gives a dropdown's items the height of the editing box's first font, lower than the
-    ' cell's font (メイリオ), whose items it then does not draw: they get the cell font's height.
-    Private Sub DataGridView1_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
-        If TypeOf e.Control Is ComboBox AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then DirectCast(e.Control, ComboBox).ItemHeight = DataGridView1.CurrentCell.InheritedStyle.Font.Height + 2
-    End Sub
     Private Sub frmScheduleInput_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Values loaded by yoteiDispSub must not trigger the CellEnter and CellValueChanged logic.
         ' LoadSw turns True only in Shown.
@@ -229,6 +224,9 @@ Friend Class frmScheduleInput
     Private Sub DataGridView1_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
         RemoveHandler e.Control.TextChanged, AddressOf EditingControl_TextChanged
         AddHandler e.Control.TextChanged, AddressOf EditingControl_TextChanged
+        ' Mono gives a dropdown's items the height of the editing box's first font, lower than the
+        ' cell's font (メイリオ), whose items it then does not draw: they get the cell font's height.
+        If TypeOf e.Control Is ComboBox AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then DirectCast(e.Control, ComboBox).ItemHeight = DataGridView1.CurrentCell.InheritedStyle.Font.Height + 2
     End Sub
 
     Private Sub EditingControl_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
