@@ -148,12 +148,36 @@ Public Class OutputTests
             Assert.True(Inked(page, 100, 1073, 80, 30), "footer")
             Assert.True(Inked(page, 395, 1073, 40, 30), "page number")
         Next
-        ' the printer: the job reached the queue (Mono's PostScript output keeps only the upper
-        ' part of each page: see the report)
+        ' the printer: whole pages, down to each page's last line and its footer
         Dim printed = PrintedPages(before)
-        Assert.True(printed.Length >= 2, "printed pages: " & printed.Length)
+        Assert.Equal(pages.Count, printed.Length)
         Assert.Contains(first.ToString("yyyy/MM/dd"), printed(0))
         Assert.Contains("1.opening", printed(0))
+        For i = 0 To printed.Length - 1
+            Assert.Contains(pages(i).TrimEnd().Split(ControlChars.Lf).Last(), printed(i))
+            Assert.Contains("徒然MyPlan.NX", printed(i))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub JapaneseEntriesArePrintedWholeOnTheirOwnLines()
+        NeedPrinter()
+        Dim root = NewData(0)
+        WriteDay(root, Today, "会議 with 田中|am 0:30|am 1:00", "次の予定")
+        Dim pages As List(Of String) = Nothing
+        StartTests.RunProgram(
+            Sub(m)
+                Ui.Answer("frmPrint", Sub(f)
+                                          pages = PageTexts(DirectCast(f, frmPrint))
+                                          ClickItem(DirectCast(f, frmPrint).tsPreview)
+                                      End Sub)
+                Ui.Answer("PrintPreviewDialog", Sub(f) PreviewPages(f))
+                Ui.Answer("frmPrint", Sub(f) ClickItem(DirectCast(f, frmPrint).tsExit))
+                ClickItem(m.tsPrint)
+            End Sub)
+        Assert.Equal(0, Ui.Pending)
+        Assert.Contains(vbLf & "▽ " & Today.ToString("yyyy/MM/dd") & " (", pages.Single())
+        Assert.Contains(vbLf & "1.会議 with 田中（am 0:30～am 1:00）" & vbLf & "2.次の予定" & vbLf, pages.Single())
     End Sub
 
     <Fact>

@@ -415,7 +415,7 @@ continue2:
             tmpRTB.SelectionFont = New Font(fontName1, fontSize1, fontstyle)
             RTB.SelectionStart = Len(RTB.Text)
             RTB.SelectionLength = 0
-            RTB.SelectedRtf = tmpRTB.Rtf
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then MonoSelectedRtf(RTB, tmpRTB) Else RTB.SelectedRtf = tmpRTB.Rtf
         End Using
         Call LastCrLfDeleteSub(RTB)
     End Sub
@@ -439,7 +439,26 @@ continue2:
         '
         RichTextBox1.SelectionStart = Len(RichTextBox1.Text)
         RichTextBox1.SelectionLength = 0
-        RichTextBox1.SelectedRtf = RTB.Rtf
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then MonoSelectedRtf(RichTextBox1, RTB) Else RichTextBox1.SelectedRtf = RTB.Rtf
+    End Sub
+    ' Mono's RichTextBox.Rtf writes each character above U+00FF as \'XXXX, which its reader takes
+    ' as one byte and two letters: under Mono the text goes in as text, each paragraph in the font
+    ' and colours of its first character, and ends in the line break that SelectedRtf adds.
+    Private Sub MonoSelectedRtf(ByVal RTB As RichTextBox, ByVal source As RichTextBox)
+        Dim start As Integer = RTB.SelectionStart
+        Dim from As Integer = 0
+        RTB.SelectedText = source.Text.Replace(vbCr, "") & vbLf
+        For Each paragraph As String In source.Text.Split(vbLf)
+            If paragraph.TrimEnd(vbCr).Length > 0 Then
+                source.Select(from, 1)
+                RTB.Select(start, paragraph.TrimEnd(vbCr).Length)
+                RTB.SelectionFont = source.SelectionFont
+                RTB.SelectionColor = source.SelectionColor
+                RTB.SelectionBackColor = source.SelectionBackColor
+            End If
+            from += paragraph.Length + 1
+            start += paragraph.TrimEnd(vbCr).Length + 1
+        Next
     End Sub
     Private Sub LastCrLfDeleteSub(ByRef RTB As RichTextBox)
         '
@@ -484,7 +503,7 @@ continue2:
         RichTextBoxCls2 = New RichTextBoxCls2
         RichTextBoxCls2.SelectionStart = 0
         RichTextBoxCls2.SelectionLength = 0
-        RichTextBoxCls2.SelectedRtf = RichTextBox1.Rtf
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then MonoSelectedRtf(RichTextBoxCls2, RichTextBox1) Else RichTextBoxCls2.SelectedRtf = RichTextBox1.Rtf
     End Sub
     '============================================================
     '   PrintDocument1　PrintPage
@@ -499,6 +518,8 @@ continue2:
         RichTextBoxCls2.PageNumber = pageCtr
         RichTextBoxCls2.BorberType = borderFlag
         RichTextBoxCls2.TodayYesNo = False
+        ' Mono's PostScript printing places and sizes text in points, though its page is in hundredths of an inch.
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not PrintDocument1.PrintController.IsPreview Then RichTextBoxCls2.TextScale = 0.72F
         '
         printPosition = RichTextBoxCls2.Print(e)
         ' Pages continue until that index reaches the end of the text.
