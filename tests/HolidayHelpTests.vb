@@ -116,12 +116,40 @@ Public Class HolidayHelpTests
         Assert.Contains("[記念日]" & vbCrLf & "1.結婚記念日", tip)
     End Sub
 
+    ''' <summary>Puts a fake xdg-open first on PATH; what it is given lands in the file named.</summary>
+    Private Shared Function FakeXdgOpen() As String
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        File.WriteAllText(Path.Combine(dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > ""$0.tmp"" && mv ""$0.tmp"" ""$0.given""" & vbLf)
+        Process.Start("chmod", "+x " & dir & "/xdg-open").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", dir & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Return Path.Combine(dir, "xdg-open.given")
+    End Function
+
+    Private Shared Function Given(file As String) As String
+        For tries = 1 To 50
+            If IO.File.Exists(file) Then Return IO.File.ReadAllText(file).TrimEnd()
+            Threading.Thread.Sleep(100)
+        Next
+        Return "(xdg-open not started)"
+    End Function
+
     <Fact>
-    Public Sub HelpPageShipsBesideTheProgramAndAboutDialogsOpen()
-        ' HelpSub opens Application.StartupPath\Html\Help.htm; Mono's shell execute cannot start it (see the report)
+    Public Sub HelpMenuHandsTheHelpPageBesideTheProgramToXdgOpen()
         Dim help = Path.Combine(Path.GetDirectoryName(GetType(frmMDIForm).Assembly.Location), "Html", "Help.htm")
         Assert.Contains("<title>SelraLix.NX 操作方法</title>", File.ReadAllText(help))
+        Dim opened = FakeXdgOpen()
+        NewRoot()
+        StartTests.AnswerLicence()
+        StartTests.RunProgram(Sub(m) m.mnOperation.PerformClick())
+        Assert.Equal(0, Ui.Pending)
+        ' the page beside the entry assembly (SelraLixNX.exe when the program runs, the runner here)
+        Assert.Equal(Path.Combine(Application.StartupPath, "Html", "Help.htm"), Given(opened))
+    End Sub
 
+    <Fact>
+    Public Sub AboutDialogsOpenAndThePaymentAddressIsHandedToXdgOpen()
+        Dim opened = FakeXdgOpen()
         NewRoot()
         StartTests.AnswerLicence()
         Dim about2 As String = ""
@@ -129,10 +157,9 @@ Public Class HolidayHelpTests
                                   Ui.Answer("frmAbout1", Sub(f)
                                                              Dim a = DirectCast(f, frmAbout1)
                                                              Assert.Contains("【お支払いについて】", a.Label2.Text)
-                                                             ' the text's mailto link, clicked, goes to HtmlLinkClicked, which cannot open it here
-                                                             ' (Mono's RichTextBox detects http and www links only, so the event is raised as Windows' RichEdit raises it)
-                                                             Ui.Answer("MessageBoxForm", Ui.Click("OK"))
-                                                             Ui.Raise(a.Label2, "OnLinkClicked", New LinkClickedEventArgs(Text.RegularExpressions.Regex.Match(a.Label2.Text, "mailto:\S+").Value))
+                                                             ' a click on the text's mailto address goes to HtmlLinkClicked
+                                                             Dim at = a.Label2.GetPositionFromCharIndex(a.Label2.Text.IndexOf("mailto:") + 3)
+                                                             Ui.Raise(a.Label2, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, at.X + 2, at.Y + 4, 0))
                                                              Ui.Answer("MessageBoxForm", Ui.Click("OK"))
                                                              a.copyBtn.PerformClick()
                                                              Assert.Equal(a.Label1.Text & vbCrLf & vbCrLf & a.Label2.Text, Clipboard.GetText())
@@ -149,6 +176,6 @@ Public Class HolidayHelpTests
         Assert.Equal(0, Ui.Pending)
         ' name, version and copyright of the entry assembly (SelraLixNX.exe when the program runs, the runner here)
         Assert.Matches("^.+\|バージョン \d+\.\d+\.\d+\.\d+\|.+$", about2)
-        Assert.Contains(Ui.Seen, Function(s) s.Contains("ファイルを開くことができません") AndAlso s.Contains("mailto:author@mail.example"))
+        Assert.Equal("mailto:author@mail.example", Given(opened))
     End Sub
 End Class

@@ -58,6 +58,16 @@ Public Class frmAbout1
         HtmlLinkClicked = Nothing
     End Sub
 
+    ' Mono's RichTextBox makes links of www., http:, https: and ftp: only: there a click on the
+    ' mailto address is handed on as the link click that Windows makes of it.
+    Private Sub Label2_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Label2.MouseClick
+        Dim link As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(Label2.Text, "mailto:\S+")
+        Dim i As Integer = Label2.GetCharIndexFromPosition(e.Location)
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso link.Success AndAlso i >= link.Index AndAlso i < link.Index + link.Length Then
+            RichTextBox1_LinkClicked(sender, New LinkClickedEventArgs(link.Value))
+        End If
+    End Sub
+
     Private Sub copyBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles copyBtn.Click
         Dim msg As String = Label1.Text & vbCrLf & vbCrLf & Label2.Text
         ' Passing False keeps the text off the clipboard once the application exits.

@@ -858,7 +858,9 @@ Partial Friend Class frmMDIForm
 
         Try
             ' The help page opens with its default handler. A missing file and a missing handler
-            ' both end in the same message.
+            ' both end in the same message (on Unix xdg-open tells of a missing file itself).
+            ' Mono's Process.Start does not hand a document to the desktop: on Unix xdg-open opens it.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then System.Diagnostics.Process.Start("xdg-open", """" & IO.Path.Combine(Application.StartupPath, "Html", "Help.htm") & """") : Exit Try
             System.Diagnostics.Process.Start(Application.StartupPath & "\Html\Help.htm")
         Catch ex As Exception
             MsgBox("操作説明のファイルが存在しません", vbCritical Or vbMsgBoxSetForeground)

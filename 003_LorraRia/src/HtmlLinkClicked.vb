@@ -10,6 +10,8 @@ Public Class HtmlLinkClicked
         c = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
         Try
+            ' Mono's Process.Start does not hand a link to the desktop: on Unix xdg-open opens it.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & linkText & """") : Exit Try
             Process.Start(linkText)
         Catch ex As Exception
             MsgBox("何らかの理由によりファイルを開くことができません。" & vbCrLf & vbCrLf & linkText & _
