@@ -26,6 +26,7 @@ Public Class ReminderTests
         SaveSetting("SelraLix.NX", "kickTime", "kickTimeType", "0")
         SaveSetting("SelraLix.NX", "kickTime", "kickMailAddr1", "")
         SaveSetting("SelraLix.NX", "kickTime", "kickMailAddr2", "")
+        SaveSetting("SelraLix.NX", "kickTime", "kickPopupSw", "0")
         SaveSetting("SelraLix.NX", "eMail", "smtpSv", "")
         SaveSetting("SelraLix.NX", "eMail", "portNo", "25")
         SaveSetting("SelraLix.NX", "eMail", "sendAddr", "")
@@ -69,8 +70,10 @@ Public Class ReminderTests
     End Sub
 
     <Fact>
-    Public Sub ReminderSetOnAnEntryPopsUpAtItsTime()
+    Public Sub ReminderSetOnAnEntryPopsUpAtItsTimeAndStaysOpenWhenSet()
         Dim root = NewRoot(0)
+        ' 「ポップアップを開いたままにする」 as 環境設定 saves it
+        SaveSetting("SelraLix.NX", "kickTime", "kickPopupSw", "1")
         Try
             Dim t = EntryInAMinute(root, "歯医者")
             StartTests.AnswerLicence()
@@ -83,6 +86,7 @@ Public Class ReminderTests
                                       Assert.NotNull(popup)
                                       Assert.Equal("歯医者", popup.Label2.Text)
                                       Assert.Equal(AmPm(t) & "の1分前になりました", popup.Label1.Text)
+                                      Assert.Equal("閉じるﾎﾞﾀﾝを押すとｸﾛｰｽﾞします", popup.Label3.Text)
                                       stamped = xmlKtRoot.SelectSingleNode("日付/通知処理日時").InnerText
                                       popup.closeBtn.PerformClick()
                                   End Sub)

@@ -184,7 +184,8 @@ Module Module1
         kickTimeType = CInt(GetSetting("SelraLix.NX", "kickTime", "kickTimeType", CStr(0)))
         kickMailAddr1 = GetSetting("SelraLix.NX", "kickTime", "kickMailAddr1", "")
         kickMailAddr2 = GetSetting("SelraLix.NX", "kickTime", "kickMailAddr2", "")
-        kickPopupSW = CInt(GetSetting("SelraLix.NX", "kickTime", "kickPopupSW", CStr(0)))
+        ' kickPopupSw as frmConfiguration saves it: Mono's registry tells names apart by case.
+        kickPopupSW = CInt(GetSetting("SelraLix.NX", "kickTime", "kickPopupSw", CStr(0)))
         'kickTime*/
 
         ' /* class
