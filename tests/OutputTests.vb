@@ -96,6 +96,13 @@ Public Class OutputTests
         Throw New TimeoutException("nothing printed into " & PdfFolder())
     End Function
 
+    ''' <summary>The pages of that PDF at 100 dpi, so that pixels are hundredths of an inch as in the preview.</summary>
+    Private Shared Function PrintedImages(before As String()) As Bitmap()
+        Dim prefix = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Process.Start(New ProcessStartInfo("pdftoppm", "-r 100 -png """ & PdfFiles().Except(before).First() & """ " & prefix) With {.UseShellExecute = False}).WaitForExit()
+        Return Directory.GetFiles(Path.GetTempPath(), Path.GetFileName(prefix) & "-*.png").OrderBy(Function(f) f).Select(Function(f) New Bitmap(f)).ToArray()
+    End Function
+
     ''' <summary>The dates of the day headings in the laid-out pages.</summary>
     Private Shared Function Headings(pages As IEnumerable(Of String)) As String()
         Return Regex.Matches(String.Concat(pages), "\d{4}/\d{2}/\d{2} \(").Cast(Of Match)().Select(Function(x) x.Value.Substring(0, 10)).ToArray()
@@ -155,7 +162,9 @@ Public Class OutputTests
         Assert.Contains("1.opening", printed(0))
         For i = 0 To printed.Length - 1
             Assert.Contains(pages(i).TrimEnd().Split(ControlChars.Lf).Last(), printed(i))
-            Assert.Contains("徒然MyPlan.NX", printed(i))
+        Next
+        For Each page In PrintedImages(before)
+            Assert.True(Inked(page, 300, 1066, 10, 6) AndAlso Inked(page, 100, 1073, 80, 30) AndAlso Inked(page, 395, 1073, 40, 30), "printed rectangle, footer and number")
         Next
     End Sub
 
