@@ -96,6 +96,13 @@ Public Class OutputTests
         Throw New TimeoutException("nothing printed into " & PdfFolder())
     End Function
 
+    ''' <summary>The pages of that PDF at 100 dpi, so that pixels are hundredths of an inch as in the preview.</summary>
+    Private Shared Function PrintedImages(before As String()) As Bitmap()
+        Dim prefix = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Process.Start(New ProcessStartInfo("pdftoppm", "-r 100 -png """ & PdfFiles().Except(before).First() & """ " & prefix) With {.UseShellExecute = False}).WaitForExit()
+        Return Directory.GetFiles(Path.GetTempPath(), Path.GetFileName(prefix) & "-*.png").OrderBy(Function(f) f).Select(Function(f) New Bitmap(f)).ToArray()
+    End Function
+
     ''' <summary>The dates of the day headings in the laid-out pages.</summary>
     Private Shared Function Headings(pages As IEnumerable(Of String)) As String()
         Return Regex.Matches(String.Concat(pages), "\d{4}/\d{2}/\d{2} \(").Cast(Of Match)().Select(Function(x) x.Value.Substring(0, 10)).ToArray()
@@ -148,12 +155,38 @@ Public Class OutputTests
             Assert.True(Inked(page, 100, 1073, 80, 30), "footer")
             Assert.True(Inked(page, 395, 1073, 40, 30), "page number")
         Next
-        ' the printer: the job reached the queue (Mono's PostScript output keeps only the upper
-        ' part of each page: see the report)
+        ' the printer: whole pages, down to each page's last line and its footer
         Dim printed = PrintedPages(before)
-        Assert.True(printed.Length >= 2, "printed pages: " & printed.Length)
+        Assert.Equal(pages.Count, printed.Length)
         Assert.Contains(first.ToString("yyyy/MM/dd"), printed(0))
         Assert.Contains("1.opening", printed(0))
+        For i = 0 To printed.Length - 1
+            Assert.Contains(pages(i).TrimEnd().Split(ControlChars.Lf).Last(), printed(i))
+        Next
+        For Each page In PrintedImages(before)
+            Assert.True(Inked(page, 300, 1066, 10, 6) AndAlso Inked(page, 100, 1073, 80, 30) AndAlso Inked(page, 395, 1073, 40, 30), "printed rectangle, footer and number")
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub JapaneseEntriesArePrintedWholeOnTheirOwnLines()
+        NeedPrinter()
+        Dim root = NewData(0)
+        WriteDay(root, Today, "会議 with 田中|am 0:30|am 1:00", "次の予定")
+        Dim pages As List(Of String) = Nothing
+        StartTests.RunProgram(
+            Sub(m)
+                Ui.Answer("frmPrint", Sub(f)
+                                          pages = PageTexts(DirectCast(f, frmPrint))
+                                          ClickItem(DirectCast(f, frmPrint).tsPreview)
+                                      End Sub)
+                Ui.Answer("PrintPreviewDialog", Sub(f) PreviewPages(f))
+                Ui.Answer("frmPrint", Sub(f) ClickItem(DirectCast(f, frmPrint).tsExit))
+                ClickItem(m.tsPrint)
+            End Sub)
+        Assert.Equal(0, Ui.Pending)
+        Assert.Contains(vbLf & "▽ " & Today.ToString("yyyy/MM/dd") & " (", pages.Single())
+        Assert.Contains(vbLf & "1.会議 with 田中（am 0:30～am 1:00）" & vbLf & "2.次の予定" & vbLf, pages.Single())
     End Sub
 
     <Fact>
