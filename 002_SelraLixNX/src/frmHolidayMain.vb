@@ -45,6 +45,8 @@ Public Class frmHolidayMain
             '＜曜日行の設定＞
             DGView1(i).Rows(0).DefaultCellStyle.BackColor = BaseMiddleColor2
             DGView1(i).Rows(0).DefaultCellStyle.Font = New Font("メイリオ", 8)
+            ' Mono draws no text in a cell lower than one line of its font: 8 pt is taller than the row.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then DGView1(i).Rows(0).DefaultCellStyle.Font = New Font("メイリオ", 7)
             Me.Controls.Add(DGView1(i))
             AddHandler DGView1(i).CellClick, AddressOf DGView1_CellClick
             AddHandler DGView1(i).SelectionChanged, AddressOf DGView1_SelectionChanged
