@@ -117,7 +117,7 @@ Public Class HolidayHelpTests
     End Sub
 
     ''' <summary>Puts a fake xdg-open first on PATH; what it is given lands in the file named.</summary>
-    Private Shared Function FakeXdgOpen() As String
+    Friend Shared Function FakeXdgOpen() As String
         Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         File.WriteAllText(Path.Combine(dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > ""$0.tmp"" && mv ""$0.tmp"" ""$0.given""" & vbLf)
@@ -126,7 +126,7 @@ Public Class HolidayHelpTests
         Return Path.Combine(dir, "xdg-open.given")
     End Function
 
-    Private Shared Function Given(file As String) As String
+    Friend Shared Function Given(file As String) As String
         For tries = 1 To 50
             If IO.File.Exists(file) Then Return IO.File.ReadAllText(file).TrimEnd()
             Threading.Thread.Sleep(100)

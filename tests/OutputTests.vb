@@ -293,8 +293,9 @@ Public Class OutputTests
         Assert.Matches(Today.AddDays(1).ToString("yyyy/MM/dd") & " \(.\)\t""~~delta\t~~\r\nepsilon\t（pm 2:00～）\r\n""", sheets(3))
     End Sub
 
-    ''' <summary>Runs the export to this file as a user does (the save dialog answered with it); gives the dialog's three labels.</summary>
-    Private Shared Function Export(outFile As String) As String()
+    ''' <summary>Runs the export to this file as a user does (the save dialog answered with it), and
+    ''' エディタで開く where asked; gives the dialog's three labels.</summary>
+    Private Shared Function Export(outFile As String, Optional editor As Boolean = False) As String()
         Dim labels As String() = Nothing
         StartTests.RunProgram(
             Sub(m)
@@ -307,6 +308,7 @@ Public Class OutputTests
                 Ui.Answer("frmExport", Sub(f)
                                            Dim ex = DirectCast(f, frmExport)
                                            labels = {ex.Label1.Text, ex.Label2.Text, ex.Label3.Text}
+                                           If editor Then ClickItem(ex.tsEditor)
                                            ClickItem(ex.tsClose)
                                        End Sub)
                 ClickItem(m.mnExport)
@@ -329,7 +331,9 @@ Public Class OutputTests
                    "00000" & vbTab & "26/12/01" & vbTab & "todo one" & vbTab & "0" & vbTab & "0" & vbTab & "0" & vbCrLf &
                    "00001" & vbTab & "26/12/02" & vbTab & "やること" & vbTab & "0" & vbTab & "1" & vbTab & "0")
         Dim outFile = Path.Combine(root, "export.txt")
-        Dim labels = Export(outFile)
+        Dim given = HolidayHelpTests.FakeXdgOpen()
+        Dim labels = Export(outFile, True)
+        Assert.Equal(outFile, HolidayHelpTests.Given(given))
         Assert.Equal({outFile, "2 日分のスケジュールデータを出力しました", "2 件の日時未定分データを出力しました"}, labels)
         Dim heading = Function(d As Date) "■ " & d.ToString("yyyy/MM/dd") & "  (" & WeekdayName(Weekday(d), True) & ")"
         Assert.Equal({heading(older), "予定" & vbTab & "pm 2:00",

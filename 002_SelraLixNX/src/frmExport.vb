@@ -110,6 +110,8 @@ Friend Class frmExport
     Private Sub EditorGoSub()
         Try
             If File.Exists(Me.filePath) Then
+                ' Mono's Process.Start does not hand a document to the desktop: on Unix xdg-open opens it.
+                If Environment.OSVersion.Platform = PlatformID.Unix Then System.Diagnostics.Process.Start("xdg-open", """" & Me.filePath & """") : Exit Try
                 System.Diagnostics.Process.Start(Me.filePath)
             End If
         Catch ex As Exception
