@@ -53,7 +53,7 @@ Public Class DalmeVoTests
     End Sub
 
     <Fact>
-    Public Sub EachMonthShowsAllItsDaysInSevenColumnsOfOneWidth()
+    Public Sub NewFileIsCreatedWhereNoneExistsAndEachMonthShowsAllItsDaysInSevenColumnsOfOneWidth()
         Dim xmlPath = Path.Combine(Path.GetTempPath(), "kinenbi_" & Guid.NewGuid().ToString("N") & ".xml")
         Using frm As New DalmeVo.NX.frmMain
             frm.KinenbiXMLPath = xmlPath
@@ -64,18 +64,6 @@ Public Class DalmeVoTests
             Assert.Equal(1, widths.Distinct().Count())
             Assert.InRange(widths.Sum(), g.ClientSize.Width - 7, g.ClientSize.Width)
             Assert.Equal("29 30 31", String.Join(" ", Enumerable.Range(0, 3).Select(Function(k) g(k, 4).Value)))
-            frm.Close()
-        End Using
-        File.Delete(xmlPath)
-    End Sub
-
-    <Fact>
-    Public Sub NewFileIsCreatedWhereNoneExists()
-        Dim xmlPath = Path.Combine(Path.GetTempPath(), "kinenbi_" & Guid.NewGuid().ToString("N") & ".xml")
-        Using frm As New DalmeVo.NX.frmMain
-            frm.KinenbiXMLPath = xmlPath
-            frm.Show()
-            Ui.Pump()
             frm.Close()
         End Using
         Dim doc As New XmlDocument

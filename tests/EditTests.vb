@@ -240,7 +240,8 @@ Public Class EditTests
         Finish()
     End Sub
 
-    ' Job 3: a range 9:00-10:00 dragged in the time view, then 「入力」 of its menu (frmScheduleInput2).
+    ' Job 3: a range 9:00-10:00 dragged in the time view, then 「入力」 of its menu (frmScheduleInput2);
+    ' then 「入力」 on a cell outside that range.
     <Fact>
     Public Sub TimeRangeInputWritesOneEntry()
         Prepare(2)
@@ -257,21 +258,7 @@ Public Class EditTests
                                         End Sub)
                 RightClick(g, col, 39)
                 Click(tv.csInput7)
-            End Sub)
-        Assert.Equal("会議|am 9:00|am10:00|0||0", ReadDay(Today))
-        Finish()
-    End Sub
-
-    ' Job 3: after a drag over 2:00-3:00, 「入力」 on the cell of 4:00 takes that cell's quarter hour.
-    <Fact>
-    Public Sub TimeInputOnACellOutsideTheLastDragTakesThatCell()
-        Prepare(2)
-        Run(Sub(m)
-                Dim tv = DirectCast(m.ActiveMdiChild, frmTimeView)
-                Dim g = tv.DataGridView1
-                Dim col = Idx(Today) + 1
-                Mouse(g, "Down", MouseButtons.Left, CellCentre(g, col, 8))
-                Mouse(g, "Move", MouseButtons.Left, CellCentre(g, col, 11))
+                ' 「入力」 on the cell of 4:00, outside the last drag, takes that cell's quarter hour
                 Ui.Answer("frmScheduleInput2", Sub(f)
                                                    DirectCast(f, frmScheduleInput2).TextBox1.Text = "茶"
                                                    DirectCast(f, frmScheduleInput2).OKBtn.PerformClick()
@@ -279,7 +266,7 @@ Public Class EditTests
                 RightClick(g, col, 16)
                 Click(tv.csInput7)
             End Sub)
-        Assert.Equal("茶|am 4:00|am 4:15|0||0", ReadDay(Today))
+        Assert.Equal("茶|am 4:00|am 4:15|0||0;会議|am 9:00|am10:00|0||0", ReadDay(Today))
         Finish()
     End Sub
 
