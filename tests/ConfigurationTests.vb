@@ -115,6 +115,7 @@ Public Class ConfigurationTests
     <Fact>
     Public Sub EachTabShowsAppliesAndKeepsItsSettings()
         Dim root = NewStartRoot()
+        SaveSetting("SelraLix.NX", "Startup", "CurrentView", "0")     ' the calendar, rebuilt by スケジュール's 適用
         StartTests.AnswerLicence()
         Ui.Seen.Clear()
         StartTests.RunProgram(Sub(m) OpenSettings(m, Sub(c)
