@@ -168,22 +168,26 @@ Public Class OutputTests
         Next
     End Sub
 
+    ''' <summary>印刷 of the open view, shown in the preview and closed; gives the text of each page laid out.</summary>
+    Private Shared Function PrintedWithPreview(m As frmMDIForm) As List(Of String)
+        Dim pages As List(Of String) = Nothing
+        Ui.Answer("frmPrint", Sub(f)
+                                  pages = PageTexts(DirectCast(f, frmPrint))
+                                  ClickItem(DirectCast(f, frmPrint).tsPreview)
+                              End Sub)
+        Ui.Answer("PrintPreviewDialog", Sub(f) PreviewPages(f))
+        Ui.Answer("frmPrint", Sub(f) ClickItem(DirectCast(f, frmPrint).tsExit))
+        ClickItem(m.tsPrint)
+        Return pages
+    End Function
+
     <Fact>
     Public Sub JapaneseEntriesArePrintedWholeOnTheirOwnLines()
         NeedPrinter()
         Dim root = NewData(0)
         WriteDay(root, Today, "会議 with 田中|am 0:30|am 1:00", "次の予定")
         Dim pages As List(Of String) = Nothing
-        StartTests.RunProgram(
-            Sub(m)
-                Ui.Answer("frmPrint", Sub(f)
-                                          pages = PageTexts(DirectCast(f, frmPrint))
-                                          ClickItem(DirectCast(f, frmPrint).tsPreview)
-                                      End Sub)
-                Ui.Answer("PrintPreviewDialog", Sub(f) PreviewPages(f))
-                Ui.Answer("frmPrint", Sub(f) ClickItem(DirectCast(f, frmPrint).tsExit))
-                ClickItem(m.tsPrint)
-            End Sub)
+        StartTests.RunProgram(Sub(m) pages = PrintedWithPreview(m))
         Assert.Equal(0, Ui.Pending)
         Assert.Contains(vbLf & "▽ " & Today.ToString("yyyy/MM/dd") & " (", pages.Single())
         Assert.Contains(vbLf & "1.会議 with 田中（am 0:30～am 1:00）" & vbLf & "2.次の予定" & vbLf, pages.Single())
@@ -204,15 +208,7 @@ Public Class OutputTests
                     m.ViewOpenSub(v)
                     shown(v) = If(v = 3, Enumerable.Range(0, ListDays).Select(Function(i) iFirstDate.AddDays(i)).Where(Function(d) d <= Today.AddDays(20)).Select(Function(d) d.ToString("yyyy/MM/dd")).ToArray(),
                                   Enumerable.Range(0, If(v = 1, 14, 2)).Select(Function(i) yyyymmdd(0, i).ToString("yyyy/MM/dd")).ToArray())
-                    Dim pages As List(Of String) = Nothing
-                    Ui.Answer("frmPrint", Sub(f)
-                                              pages = PageTexts(DirectCast(f, frmPrint))
-                                              ClickItem(DirectCast(f, frmPrint).tsPreview)
-                                          End Sub)
-                    Ui.Answer("PrintPreviewDialog", Sub(f) PreviewPages(f))
-                    Ui.Answer("frmPrint", Sub(f) ClickItem(DirectCast(f, frmPrint).tsExit))
-                    ClickItem(m.tsPrint)
-                    printed(v) = Headings(pages)
+                    printed(v) = Headings(PrintedWithPreview(m))
                 Next
                 m.ViewOpenSub(0)
             End Sub)
