@@ -114,7 +114,7 @@ Public Class OutputTests
         Dim root = NewData(0)
         Dim first = New Date(Today.Year, Today.Month, 1)
         first = first.AddDays(-first.DayOfWeek)
-        Dim last = first.AddDays(34)
+        Dim last = first.AddDays(41)   ' the month view's 42nd cell: a six-week month prints whole
         Dim many = Enumerable.Range(1, 70).Select(Function(i) "n" & i.ToString("00")).ToArray()
         WriteDay(root, first.AddDays(-1), "before")
         WriteDay(root, first, "opening|am 9:00|am 10:00")

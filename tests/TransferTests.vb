@@ -237,6 +237,17 @@ Public Class TransferTests
         Assert.False(File.Exists(Path.Combine(copy, gone)))
     End Sub
 
+    ''' <summary>The backup's overlap check (and the removable media's): a folder inside the root folder, by either separator.</summary>
+    <Fact>
+    Public Sub FolderInsideTheRootFolderIsSeenAsInsideIt()
+        Dim root = Path.Combine(Path.GetTempPath(), "MyPlan")
+        Assert.True(IsSameParentPathFunction(Path.Combine(root, "bk"), root))
+        Assert.True(IsSameParentPathFunction(root & "\bk\", root & "\"))
+        Assert.True(IsSameParentPathFunction(root, root))
+        Assert.False(IsSameParentPathFunction(root & "2", root))
+        Assert.False(IsSameParentPathFunction(Path.GetTempPath(), root))
+    End Sub
+
     <Fact>
     Public Sub AutomaticBackupAtExitKeepsTheNewestGenerations()
         Dim root As String = Nothing

@@ -518,8 +518,8 @@ Module Module1
         If Microsoft.VisualBasic.Strings.Right(pPath, 1) = "\" Then : _
             pPath = Microsoft.VisualBasic.Strings.Left(pPath, pPath.Length - 1) : End If
 
-        Folders = cPath.ToLower().Split(New Char(0) {"\"c})
-        pFolders = pPath.ToLower().Split(New Char(0) {"\"c})
+        Folders = cPath.ToLower().Split(New Char(1) {"\"c, IO.Path.DirectorySeparatorChar})
+        pFolders = pPath.ToLower().Split(New Char(1) {"\"c, IO.Path.DirectorySeparatorChar})
 
         IsExist = True
         For k As Integer = 0 To pFolders.GetUpperBound(0)

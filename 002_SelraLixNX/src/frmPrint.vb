@@ -29,13 +29,13 @@ Public Class frmPrint
         RegistryGetSub()
         '
         Select Case CurrentView
-            ' Positions index the day cells: 0-34 for the month view (35 cells), 0-13 for
+            ' Positions index the day cells: 0-41 for the month view (42 cells), 0-13 for
             ' biweekly, and 0-6 for weekly.
             Case 0 '１か月表示
                 pFirstDate = yyyymmdd(0, 0)
-                pLastDate = yyyymmdd(0, 34)
+                pLastDate = yyyymmdd(0, 41)
                 firstPos = 0
-                lastPos = 34
+                lastPos = 41
             Case 1 '隔週表示
                 pFirstDate = yyyymmdd(0, 0)
                 pLastDate = yyyymmdd(0, 13)

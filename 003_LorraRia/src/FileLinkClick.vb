@@ -14,6 +14,8 @@ Public Class FileLinkClick
             Cursor.Current = Cursors.WaitCursor
             If Not IsDate(strUrl) Then
                 Try
+                    ' Mono's Process.Start does not hand a document to the desktop: on Unix xdg-open opens it.
+                    If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & strUrl & """") : Exit Try
                     Process.Start(strUrl)
                 Catch ex As Exception
                     MsgBox("何らかの理由によりファイルを開くことができません。" & vbCrLf & _
