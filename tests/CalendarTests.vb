@@ -198,13 +198,16 @@ Public Class CalendarTests
 
     <Fact>
     Public Sub ADayShowsItsToolTipWhenThePointerRestsOnIt()
-        NewData(False)
+        Dim root = NewData(False)
+        Dim day = FirstShown(Today, False).AddDays(10)
+        WriteDay(root, day, "会議")
         Run(Sub(m, cal)
-                ' a day's tooltip pops up, titled with its date (the day under the pointer of the
-                ' display may come first; under Mono it pops up in an MDI child only with ShowAlways)
+                ' a day with an entry has a tooltip, which pops up titled with its date (the day
+                ' under the pointer of the display may come first; under Mono it pops up in an MDI
+                ' child only with ShowAlways)
                 Raise(cal.DGView1(10), "OnMouseEnter", EventArgs.Empty)
                 Ui.Pump(1500)
-                Assert.Matches("^\d{4}/\d{1,2}/\d{1,2}$", cal.ToolTip1.ToolTipTitle)
+                Assert.Equal(day.ToString("yyyy/M/d"), cal.ToolTip1.ToolTipTitle)
             End Sub)
     End Sub
 End Class

@@ -258,15 +258,15 @@ Public Class EditTests
                                         End Sub)
                 RightClick(g, col, 39)
                 Click(tv.csInput7)
-                ' 「入力」 on the cell of 4:00, outside the last drag, takes that cell's quarter hour
+                ' 「入力」 on the cell of 11:00, outside the last drag, takes that cell's quarter hour
                 Ui.Answer("frmScheduleInput2", Sub(f)
                                                    DirectCast(f, frmScheduleInput2).TextBox1.Text = "茶"
                                                    DirectCast(f, frmScheduleInput2).OKBtn.PerformClick()
                                                End Sub)
-                RightClick(g, col, 16)
+                RightClick(g, col, 44)
                 Click(tv.csInput7)
             End Sub)
-        Assert.Equal("茶|am 4:00|am 4:15|0||0;会議|am 9:00|am10:00|0||0", ReadDay(Today))
+        Assert.Equal("会議|am 9:00|am10:00|0||0;茶|am11:00|am11:15|0||0", ReadDay(Today))
         Finish()
     End Sub
 

@@ -165,7 +165,7 @@ Public Class ViewsTests
     Public Sub TypingInACellSavesOnEnterAndCancelsOnEsc()
         Dim root = NewData()
         Dim t = CInt(Today.DayOfWeek)
-        WriteDay(root, Today, "今日|am 3:00|am 4:00")
+        WriteDay(root, Today, "今日|am 8:00|am 9:00")
         WriteDay(root, Today.AddDays(1), "明日")
         Start(1, Sub(m)
                      Dim n = DirectCast(m.ActiveMdiChild, frmNoteView)
@@ -178,15 +178,15 @@ Public Class ViewsTests
                      Type(n.TextBox1, "取消", ChrW(27))
                      Assert.Equal({"今日", "ノート"}, Titles(root, Today))
 
-                     ' time view: a range of quarter hours gives the start and end times (early rows:
-                     ' Mono shows the chart from 0:00, not scrolled to timeviewIniTime)
+                     ' time view: a range of quarter hours gives the start and end times (rows below
+                     ' the start hour, 6:00, where the chart opens)
                      ClickItem(m.tsTimeView)
                      Dim tv = DirectCast(m.ActiveMdiChild, frmTimeView)
-                     ClickCell(tv.DataGridView1, t + 1, 4, 5)
+                     ClickCell(tv.DataGridView1, t + 1, 28, 29)
                      Type(tv.TextBox1, "朝", ChrW(13))
                      Assert.Equal({"朝", "今日", "ノート"}, Titles(root, Today))
-                     Assert.Contains("##time" & vbCrLf & "am 1:00" & vbCrLf & "##tim2" & vbCrLf & "am 1:30", ReadDay(root, Today))
-                     ClickCell(tv.DataGridView1, t + 1, 13)
+                     Assert.Contains("##time" & vbCrLf & "am 7:00" & vbCrLf & "##tim2" & vbCrLf & "am 7:30", ReadDay(root, Today))
+                     ClickCell(tv.DataGridView1, t + 1, 33)
                      Assert.Equal("今日", tv.TextBox1.Text)
                      Type(tv.TextBox1, "取消", ChrW(27))
                      ClickCell(tv.DGView1(t), 0, 1)      ' the untimed entries over the chart
@@ -246,6 +246,33 @@ Public Class ViewsTests
                      Assert.StartsWith("##title" & vbCrLf & "済" & vbCrLf & "##color" & vbCrLf & "0" & vbCrLf & "##time" & vbCrLf & "am 9:00" & vbCrLf & "##tim2" & vbCrLf & vbCrLf & "##kida" & vbCrLf & vbCrLf & "##kanr" & vbCrLf & "1" & vbCrLf, ReadDay(root, Today.AddDays(1)))
                      Assert.Equal(4, dv.DGView1(1).RowCount)
                      Assert.Equal({"済", "未"}, Titles(root, Today))
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EachViewEndsAboveItsStepButtons_AndTheTimeChartOpensAtItsStartHour()
+        NewData()
+        Start(0, Sub(m)
+                     Dim wrong As New List(Of String)
+                     For v = 0 To 4
+                         m.ViewOpenSub(v) : Ui.Pump(300)
+                         ' the lowest grid: the month's sixth week, the note's last day, the chart, the list, a day of 2Days
+                         Dim f = m.ActiveMdiChild
+                         Dim pair As Control() = Nothing
+                         If TypeOf f Is frmCalendar Then pair = {DirectCast(f, frmCalendar).DGView1(41), DirectCast(f, frmCalendar).HomeBtn}
+                         If TypeOf f Is frmNoteView Then pair = {DirectCast(f, frmNoteView).DGView1(13), DirectCast(f, frmNoteView).HomeBtn}
+                         If TypeOf f Is frmTimeView Then pair = {DirectCast(f, frmTimeView).DataGridView1, DirectCast(f, frmTimeView).HomeBtn}
+                         If TypeOf f Is frmListView Then pair = {DirectCast(f, frmListView).DataGridView1, DirectCast(f, frmListView).HomeBtn}
+                         If TypeOf f Is frm2Days Then pair = {DirectCast(f, frm2Days).DGView1(0), DirectCast(f, frm2Days).HomeBtn}
+                         If pair(0).RectangleToScreen(pair(0).ClientRectangle).Bottom > pair(1).RectangleToScreen(pair(1).ClientRectangle).Top Then wrong.Add(f.Name)
+                         If v = 2 Then
+                             ' the first whole row of the chart is the start hour's
+                             Dim g = DirectCast(pair(0), DataGridView), top = timeviewIniTime * 4
+                             Dim above = Enumerable.Range(0, top).Sum(Function(r) g.Rows(r).Height)
+                             Assert.InRange(g.VerticalScrollingOffset, above - g.Rows(top - 1).Height + 1, above)
+                         End If
+                     Next
+                     Assert.Empty(wrong)
                  End Sub)
     End Sub
 

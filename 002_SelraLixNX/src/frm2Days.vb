@@ -9,12 +9,16 @@ Friend Class frm2Days
         InputDGView = Nothing
         Call InputAreaReadySub(TextBox1)    '入力用ボックスの初期処理
         ' The controls stay hidden until Shown has loaded the data and placed the buttons.
-        SplitContainer1.Visible = False
-        Panel2.Visible = False
-        Panel3.Visible = False
-        Panel4.Visible = False
-        ToolStrip2.Visible = False
-        OnePointButton.Visible = False
+        ' Mono does not re-anchor a hidden control when the view is maximized after Load, so that the
+        ' lower part of the view would lie under the step buttons: there nothing is hidden.
+        If Type.GetType("Mono.Runtime") Is Nothing Then
+            SplitContainer1.Visible = False
+            Panel2.Visible = False
+            Panel3.Visible = False
+            Panel4.Visible = False
+            ToolStrip2.Visible = False
+            OnePointButton.Visible = False
+        End If
         Me.ControlBox = False                           '枠無し表示にする
         Me.WindowState = FormWindowState.Maximized      'スクリーンサイズに変更
         Me.BackColor = BaseMiddleColor2

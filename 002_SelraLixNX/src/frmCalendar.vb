@@ -21,11 +21,15 @@ Public Class frmCalendar
         InputDGView = Nothing           '入力または編集中のセルのあるDGView = Nothing
         InputAreaReadySub(TextBox1)     '入力セル作成
 
-        SplitContainer1.Visible = False
-        Panel2.Visible = False
-        Panel3.Visible = False
-        Panel4.Visible = False
-        OnePointButton.Visible = False
+        ' Mono does not re-anchor a hidden control when the view is maximized after Load, so that the
+        ' lower part of the view would lie under the step buttons: there nothing is hidden.
+        If Type.GetType("Mono.Runtime") Is Nothing Then
+            SplitContainer1.Visible = False
+            Panel2.Visible = False
+            Panel3.Visible = False
+            Panel4.Visible = False
+            OnePointButton.Visible = False
+        End If
         ' Mono keeps a button's text 4 px inside its edges and draws none lower than a line: the
         ' 24 px step buttons get 2 px of that back at top and bottom.
         If Type.GetType("Mono.Runtime") IsNot Nothing Then

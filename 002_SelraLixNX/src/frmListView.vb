@@ -18,7 +18,8 @@ Friend Class frmListView
         '個別メニューの設定
         Call InputAreaReadySub(TextBox1)
         '先ず、非表示にする
-        Call VisibleChangeSub(False)
+        ' (not under Mono, which does not re-anchor a hidden control when the view is maximized after Load)
+        If Type.GetType("Mono.Runtime") Is Nothing Then Call VisibleChangeSub(False)
         CType(Me, System.Windows.Forms.Form).ControlBox = False
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         Me.BackColor = BaseMiddleColor2

@@ -31,13 +31,17 @@ Friend Class frmNoteView
 
         ' These controls stay hidden until Shown has loaded dates and schedules, then are revealed
         ' together.
-        SplitContainer1.Visible = False
-        DataGridView4.Visible = False
-        DataGridView5.Visible = False
-        Panel2.Visible = False
-        Panel3.Visible = False
-        Panel4.Visible = False
-        OnePointButton.Visible = False
+        ' Mono does not re-anchor a hidden control when the view is maximized after Load, so that the
+        ' lower part of the view would lie under the step buttons: there nothing is hidden.
+        If Type.GetType("Mono.Runtime") Is Nothing Then
+            SplitContainer1.Visible = False
+            DataGridView4.Visible = False
+            DataGridView5.Visible = False
+            Panel2.Visible = False
+            Panel3.Visible = False
+            Panel4.Visible = False
+            OnePointButton.Visible = False
+        End If
 
         Me.ControlBox = False
         Me.WindowState = FormWindowState.Maximized

@@ -14,14 +14,18 @@ Partial Friend Class frmTimeView
         InputAreaReadySub(TextBox1)
         InputAreaReadySub(TextBox3)
 
-        SplitContainer1.Visible = False
+        ' Mono does not re-anchor a hidden control when the view is maximized after Load, so that the
+        ' lower part of the view would lie under the step buttons: there nothing is hidden.
+        If Type.GetType("Mono.Runtime") Is Nothing Then
+            SplitContainer1.Visible = False
 
-        DataGridView1.Visible = False ' ちらつき軽減のため
+            DataGridView1.Visible = False ' ちらつき軽減のため
 
-        Panel2.Visible = False
-        Panel3.Visible = False
-        Panel4.Visible = False
-        OnePointButton.Visible = False
+            Panel2.Visible = False
+            Panel3.Visible = False
+            Panel4.Visible = False
+            OnePointButton.Visible = False
+        End If
 
         Me.ControlBox = False
         Me.WindowState = FormWindowState.Maximized
@@ -82,6 +86,12 @@ Partial Friend Class frmTimeView
         BtnAndMiteiColWidthSub()
 
         disp7Sub(0)
+        ' Mono keeps FirstDisplayedScrollingRowIndex without scrolling to it: there the chart is
+        ' scrolled down to the start hour by making current the cell a screenful below it.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            DataGridView1.CurrentCell = DataGridView1(0, Math.Min(FirstRowIdx + DataGridView1.DisplayedRowCount(False) - 1, DataGridView1.RowCount - 1))
+            DataGridView1.ClearSelection()
+        End If
 
         BtnPosSetSub()
 
