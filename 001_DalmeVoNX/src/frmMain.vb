@@ -107,13 +107,17 @@ Public Class frmMain
                     '標準属性
                     System.IO.File.SetAttributes(kinenbiXmlFile, IO.FileAttributes.Archive)
                 End If
-                ' Only XmlException is handled here.
+                ' XML, I/O and access errors are reported here.
                 xmlDoc.Save(kinenbiXmlFile)
 
                 MsgBox("登録したデータはこのソフトを再度起動した時点で反映されます。", MsgBoxStyle.Information)
 
             Catch xmlEx As System.Xml.XmlException
                 MsgBox("XMLファイルの更新の際エラーが発生しました。" & vbCrLf & vbCrLf & xmlEx.ToString, MsgBoxStyle.Critical)
+            Catch ioEx As System.IO.IOException
+                MsgBox("XMLファイルの更新の際エラーが発生しました。" & vbCrLf & vbCrLf & ioEx.ToString, MsgBoxStyle.Critical)
+            Catch uaEx As System.UnauthorizedAccessException
+                MsgBox("XMLファイルの更新の際エラーが発生しました。" & vbCrLf & vbCrLf & uaEx.ToString, MsgBoxStyle.Critical)
             End Try
 
         End If
@@ -197,6 +201,14 @@ Public Class frmMain
                     MsgBoxStyle.Critical)
 
                 ' On failure xmlDoc stays empty, so later lookups find no anniversaries.
+                Exit Sub
+            Catch ioEx As System.IO.IOException
+                MsgBox("記念日XMlの初期化の際にエラーが発生しました。" & vbCrLf & ioEx.ToString, _
+                    MsgBoxStyle.Critical)
+                Exit Sub
+            Catch uaEx As System.UnauthorizedAccessException
+                MsgBox("記念日XMlの初期化の際にエラーが発生しました。" & vbCrLf & uaEx.ToString, _
+                    MsgBoxStyle.Critical)
                 Exit Sub
             End Try
 
