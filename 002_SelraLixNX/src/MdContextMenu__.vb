@@ -330,10 +330,10 @@ Module MdContextMenu操作
                 csColIdx = dgv中.ColumnIndex
                 ' Column 0 is not a date. Columns 1 to timeviewCols map to date indexes 0 upward.
                 csDateIdx = csColIdx - 1
-                'スケジュールエリアの使用行数の取得
-                useRow = MdスケジュールReadWrite.ScheduleExtendFunction(scheduleData(0, csDateIdx))
 
                 If (csColIdx >= 1 And csColIdx <= timeviewCols And csRowIdx >= 0) Then
+                    'スケジュールエリアの使用行数の取得
+                    useRow = MdスケジュールReadWrite.ScheduleExtendFunction(scheduleData(0, csDateIdx))
                     ' The first two characters of the Tag hold a 1-based entry number, with "00"
                     ' for an empty slot. For example, "03" gives csPosIdx 2.
                     csPosIdx = CType(csDGView(csColIdx, csRowIdx).Tag.Substring(0, 2), Integer) - 1
