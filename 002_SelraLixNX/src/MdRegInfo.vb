@@ -46,13 +46,18 @@ Module MdRegInfo
         Try
             Dim strmRdr As StreamReader
             strmRdr = New StreamReader(RegInfoXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlRegDoc.Load(strmRdr)
-            strmRdr.Close()
-            ' SaveRegInfo appends new entries to this root, so loading must succeed before any
+            Using strmRdr
+                xmlRegDoc.Load(strmRdr)
+                strmRdr.Close()
+            End Using
+            ' SaveRegInfo appends new entries to this root, so the root must be set before any
             ' save.
             xmlRegRoot = xmlRegDoc.DocumentElement
         Catch e As Exception
             MsgBox("RegInfoXMLファィルが壊れているようです。" & vbCrLf & vbCrLf & e.ToString, MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical + MsgBoxStyle.Question)
+            xmlRegDoc = New Xml.XmlDocument
+            xmlRegDoc.LoadXml("<?xml version='1.0' encoding='shift_jis'?><MyPlanNxRegInfoRoot></MyPlanNxRegInfoRoot>")
+            xmlRegRoot = xmlRegDoc.DocumentElement
         End Try
 
     End Sub
