@@ -427,7 +427,7 @@ Module MdSmallCalendar
                         csPasteSub(yyyymmdd(csDGViewIdx - 1, csDateIdx))    '貼り付け操作
                         UndoDataSaveSub(1, yyyymmdd(csDGViewIdx - 1, csDateIdx), Date.MinValue)
                     Case "csSmallInput"
-                        With frmListView.DataGridView1
+                        With frm2Days
                             InputDialogOpenSub(.PointToScreen(New Point(0, 0)), csDGViewIdx, csDateIdx)
                         End With
                 End Select
@@ -468,7 +468,7 @@ Module MdSmallCalendar
     Private Sub SmallDGView1_2_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles SmallDGView1.MouseDoubleClick, SmallDGView2.MouseDoubleClick
         Dim currentRow As Integer = CType(sender, DataGridView).CurrentCell.RowIndex
         Dim currentColumn As Integer = CType(sender, DataGridView).CurrentCell.ColumnIndex
-        If currentRow = -1 Then Exit Sub
+        If currentRow <= 0 Then Exit Sub
 
         ' Only the month view opens the dialog on double-click, and only for the left button.
         If CurrentView = 0 AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
@@ -482,7 +482,7 @@ Module MdSmallCalendar
     Private Sub SmallDGView1_2_MouseClick(sender As Object, e As MouseEventArgs) Handles SmallDGView1.MouseClick, SmallDGView2.MouseClick
         Dim currentRow As Integer = CType(sender, DataGridView).CurrentCell.RowIndex
         Dim currentColumn As Integer = CType(sender, DataGridView).CurrentCell.ColumnIndex
-        If currentRow = -1 Then Exit Sub
+        If currentRow <= 0 Then Exit Sub
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Select Case CurrentView
