@@ -51,15 +51,10 @@ Module MdUndoRedo
         frmMDIForm.mnUndo.Enabled = True
         frmMDIForm.tsUndo.Enabled = True
 
-        ' UndoMaxCtr is only ever raised here, never lowered.
-        If UndoCtr >= UndoMaxCtr Then
-            UndoMaxCtr = UndoCtr
-            frmMDIForm.mnRedo.Enabled = False
-            frmMDIForm.tsRedo.Enabled = False
-        Else
-            frmMDIForm.mnRedo.Enabled = True
-            frmMDIForm.tsRedo.Enabled = True
-        End If
+        ' UndoMaxCtr is set here to the current step, so steps undone before a new edit cannot be redone.
+        UndoMaxCtr = UndoCtr
+        frmMDIForm.mnRedo.Enabled = False
+        frmMDIForm.tsRedo.Enabled = False
 
     End Sub
     ''' <summary>
