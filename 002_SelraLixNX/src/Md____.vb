@@ -103,7 +103,7 @@ Module Md時刻監視
             Dim ii As Integer
             xNodeListA = xmlKtDoc.SelectNodes("//日付[@date='" & ymdw.ToString("yyyy/M/d") & "']")
 
-            For Each xmlKtNode In xNodeListA
+            For Each xmlKtNode In xNodeListA.Cast(Of XmlNode)().ToList()
                 xmlKtRoot.RemoveChild(xmlKtNode)       '//通知データの削除
                 kickUpdateSw = True
             Next
@@ -323,10 +323,11 @@ Module Md時刻監視
             MailSubject = "徒然MyPlan.NXからの通知です（" & Left(titleW, 20) & "）"
             MailBody = "┏◆" & kickDataW & "になりました。徒然MyPlan.NXからの通知です。" & vbCrLf & "┃予定日時：" & CDate(ymdW).ToString("yyyy/MM/dd") & "　" & Timew & vbCrLf & "┃予定内容：" & titleW & vbCrLf & "┗━━━━━━━━━━━━━━━━━━━━━━━"
             Try
-                Dim mailclient As New SmtpClient
-                mailclient.Host = smtpSv
-                mailclient.Port = portNo
-                mailclient.Send(MailFrom, MailAddr, MailSubject, MailBody)
+                Using mailclient As New SmtpClient
+                    mailclient.Host = smtpSv
+                    mailclient.Port = portNo
+                    mailclient.Send(MailFrom, MailAddr, MailSubject, MailBody)
+                End Using
             Catch ex As Exception
                 MsgBox("メール送信が失敗しました｡" & vbCrLf & vbCrLf & MailAddr & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Critical)
             End Try
