@@ -20,7 +20,7 @@ Module Md圧縮展開LZH
         '実行するコマンド
         Dim cmd As String = "a -d1 -jso1 -n1 {archive} {files}"
         '圧縮したいファイル
-        cmd = cmd.Replace("{files}", """" & parentPath & """ " & fileName)
+        cmd = cmd.Replace("{files}", """" & parentPath & """ """ & fileName & """")
         'アーカイブファイル
         cmd = cmd.Replace("{archive}", ToCommandStringFromFile(LZHArchiveFilePath))
 
@@ -95,8 +95,11 @@ Module Md圧縮展開LZH
     ''' If LoadLibrary fails, the handle is zero and GetProcAddress then returns zero, which Execute
     ''' checks.
     ''' </summary>
+    Private _dllHandle As IntPtr = IntPtr.Zero
     Private Function GetFunctionAddress() As IntPtr
-        Dim _dllHandle As IntPtr = LoadLibrary("Unlha32.dll")
+        If _dllHandle = IntPtr.Zero Then
+            _dllHandle = LoadLibrary("Unlha32.dll")
+        End If
         ' 目的の関数で DLL をロードする。
         Return GetProcAddress(_dllHandle, "Unlha")
     End Function
