@@ -256,7 +256,7 @@ Module Md日時未定Schedule
             RowHeightAndBgSetSub(j)
         Next
         TodoDGView.ClearSelection()
-        TodoDGView.FirstDisplayedScrollingRowIndex = scrollBars
+        If scrollBars >= 0 AndAlso scrollBars < TodoDGView.RowCount Then TodoDGView.FirstDisplayedScrollingRowIndex = scrollBars
     End Sub
     Private Sub RowHeightAndBgSetSub(ByVal rowIdx As Integer)
 
