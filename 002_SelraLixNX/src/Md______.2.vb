@@ -51,11 +51,12 @@ Module Mdネットワーク
             Dim sR As Integer
             Dim rBytes() As Byte
             rBytes = New Byte(1023) {}
-            ' A single Read of at most 1024 bytes, so longer content is cut off. The whole buffer
-            ' is decoded regardless of sR, so unfilled bytes come through as NUL characters at the
-            ' end of the string.
+            ' A single Read of at most 1024 bytes, so longer content is cut off. Only the sR bytes
+            ' actually read are decoded.
             sR = resStream.Read(rBytes, 0, rBytes.Length)
-            outLine = System.Text.Encoding.GetEncoding("Shift_Jis").GetString(rBytes)
+            outLine = System.Text.Encoding.GetEncoding("Shift_Jis").GetString(rBytes, 0, sR)
+            resStream.Close()
+            res.Close()
         Catch ex As Exception
             '読み込んだアクセスポイントの最終変更をファイルから得る（比較した時点）
             outLine = ""
