@@ -38,8 +38,7 @@ Module Md暗号化複合化
 
                 Try
 
-                    Dim fs As System.IO.FileStream
-                    fs = New System.IO.FileStream(fName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    Using fs As New System.IO.FileStream(fName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     If fs.Length > 0 Then
                         Dim Datas As Byte() = New Byte(fs.Length - 1) {}
@@ -60,6 +59,7 @@ Module Md暗号化複合化
                         dataArray = CryptString.Split(vbLf)
 
                     End If
+                    End Using
                 Catch ex As Exception
                     MsgBox("ファイルの読み込み中に異常が発生しました。" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground)
                 End Try
