@@ -171,8 +171,9 @@ Module Mdクラスカラー
     Function JpegCreateFunction(width As Integer, height As Integer, tColor As Color) As Bitmap
 
         Dim bmp As New Bitmap(width, height)
-        Dim g As Graphics = Graphics.FromImage(bmp)
-        g.FillRectangle(New SolidBrush(tColor), New Rectangle(0, 0, width, height))
+        Using g As Graphics = Graphics.FromImage(bmp), br As New SolidBrush(tColor)
+            g.FillRectangle(br, New Rectangle(0, 0, width, height))
+        End Using
 
         Return bmp
 
