@@ -355,7 +355,7 @@ Module Module1
         DataGridView.SelectionMode = DataGridViewSelectionMode.CellSelect
         DataGridView.MultiSelect = False
         DataGridView.ScrollBars = ScrollBars.None
-        DataGridView.RowsDefaultCellStyle.Font = New Font("Aial", 8)
+        DataGridView.RowsDefaultCellStyle.Font = New Font("Arial", 8)
         DataGridView.ShowCellToolTips = False
         DataGridView.AllowDrop = True
 
