@@ -297,9 +297,10 @@ Partial Friend Class MyApplication
 
         If File.Exists(kinenbiXmlFile) Then
             Try
-                Dim xmlSr = New StreamReader(kinenbiXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-                xmlKiDoc.Load(xmlSr)
-                xmlSr.Close()
+                Using xmlSr = New StreamReader(kinenbiXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                    xmlKiDoc.Load(xmlSr)
+                    xmlSr.Close()
+                End Using
             Catch ex As Exception
                 MsgBox("記念日XMLファィルが壊れているようです。" & vbCrLf & vbCrLf & ex.ToString(), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground)
             End Try
@@ -321,9 +322,10 @@ Partial Friend Class MyApplication
         End If
 
         Try
-            Dim xmlSr = New StreamReader(holidayXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlHoDoc.Load(xmlSr)
-            xmlSr.Close()
+            Using xmlSr = New StreamReader(holidayXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                xmlHoDoc.Load(xmlSr)
+                xmlSr.Close()
+            End Using
             xmlHoRoot = xmlHoDoc.DocumentElement
         Catch ex As Exception
             MsgBox("休日XMLファィルが壊れているようです。" & vbCrLf & vbCrLf & ex.ToString(), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground)
@@ -348,9 +350,10 @@ Partial Friend Class MyApplication
         End If
 
         Try
-            Dim xmlSr = New StreamReader(kickTimeXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlKtDoc.Load(xmlSr)
-            xmlSr.Close()
+            Using xmlSr = New StreamReader(kickTimeXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                xmlKtDoc.Load(xmlSr)
+                xmlSr.Close()
+            End Using
             xmlKtRoot = xmlKtDoc.DocumentElement
         Catch ex As Exception
             MsgBox("予定通知XMLファィルが壊れているようです。" & vbCrLf & vbCrLf & ex.ToString(), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground)
