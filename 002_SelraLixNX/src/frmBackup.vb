@@ -101,6 +101,9 @@ Public Class frmBackup
         If IsSameParentPathFunction(Me.TarFolder, MyPlanPath) = True Then
             Return 3
         End If
+        If My.Computer.FileSystem.DirectoryExists(MyPlanPath) = False Then
+            Return 1
+        End If
         '指定フォルダが既に存在する時は削除するかどうか確認
         If My.Computer.FileSystem.DirectoryExists(Me.TarFolder) = True Then
             Dim Msg As String = Me.TarFolder & "に含まれるサブフォルダとファイルを削除してからバックアップを行ないます。よろしいですか？"
@@ -127,7 +130,11 @@ Public Class frmBackup
         If My.Computer.FileSystem.GetDriveInfo(Drive).IsReady = True Then
             If My.Computer.FileSystem.DirectoryExists(MyPlanPath) = True Then
                 'バックアップを行う
-                My.Computer.FileSystem.CopyDirectory(MyPlanPath, Me.TarFolder, UIOption.AllDialogs, UICancelOption.DoNothing)
+                Try
+                    My.Computer.FileSystem.CopyDirectory(MyPlanPath, Me.TarFolder, UIOption.AllDialogs, UICancelOption.ThrowException)
+                Catch ex As OperationCanceledException
+                    Return 2
+                End Try
                 'ハードウェアの安全な取り外しを行うかどうか
                 If Me.CheckBox1.Checked = True Then
                     '取り外し可能なドライブの時は「ハードウェアの安全な取り外し」ダイアログを開く
@@ -138,11 +145,10 @@ Public Class frmBackup
                     End If
 
                 End If
-                ' UICancelOption.DoNothing makes cancelling the copy dialog raise no exception, so
-                ' this path still returns 0.
+                ' A cancelled copy returns 2 above, so only a finished copy reaches this point.
                 Return 0
             Else
-                ' By this point a confirmed target folder has already been deleted.
+                ' The data folder was present before a confirmed target folder was deleted.
                 Return 1
             End If
         Else
