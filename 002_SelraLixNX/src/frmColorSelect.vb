@@ -5,9 +5,9 @@ Friend Class frmColorSelect
   Private CMenuStrip As ContextMenuStrip = Nothing
     Private meLocation As New Point
   ''' <summary>
-  ''' This stays 0, the reset value, until a button is pressed.
+  ''' This stays -1, the cancel value, until a button is pressed.
   ''' </summary>
-  Private colorIdx As Integer
+  Private colorIdx As Integer = -1
 #End Region
 
 #Region " プロパティ "
