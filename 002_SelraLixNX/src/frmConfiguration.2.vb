@@ -148,6 +148,7 @@ Partial Friend Class frmConfiguration
         If tekiBtn.Enabled = True Then
             ' currentTab is only updated after this guard, so it still holds the tab with
             ' unapplied edits and the user is sent back there.
+            If TabControl1.SelectedIndex = currentTab Then Exit Sub
             TabControl1.SelectedIndex = currentTab
             MsgBox("更新されている項目があります。先に適用ボタンをクリックして下さい", MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxSetForeground)
             Exit Sub
