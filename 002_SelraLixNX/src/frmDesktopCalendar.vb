@@ -191,9 +191,9 @@ Public Class frmDesktopCalendar
 
         For i As Integer = 0 To Lbl2.GetUpperBound(0)
             ymStr = Today.ToString("yyyy/MM")
-            ' Days outside the current month turn gray; the test compares the first seven
-            ' characters of the date's default string with yyyy/MM.
-            Lbl2(i).ForeColor = IIf(DTCyyyymmdd(i).ToString.Substring(0, 7) = ymStr, Color.White, Color.Gray)
+            ' Days outside the current month turn gray; the test compares the date formatted
+            ' as yyyy/MM with yyyy/MM.
+            Lbl2(i).ForeColor = IIf(DTCyyyymmdd(i).ToString("yyyy/MM") = ymStr, Color.White, Color.Gray)
         Next
 
         For i As Integer = 0 To Lbl2.GetUpperBound(0)
@@ -262,6 +262,7 @@ Public Class frmDesktopCalendar
                 ToolTip1.SetToolTip(Lbl2(i), toolStr)
             End If
 
+            Dim oldFont As Font = Lbl2(i).Font
             If kinenStr <> "" Or yoteiCount > 0 Then
                 Lbl2(i).Font = New Font(Lbl2(i).Font, FontStyle.Underline)
                 Lbl2(i).Cursor = Cursors.Hand
@@ -269,6 +270,7 @@ Public Class frmDesktopCalendar
                 Lbl2(i).Font = New Font(Lbl2(i).Font, FontStyle.Regular)
                 Lbl2(i).Cursor = Cursors.Default
             End If
+            oldFont.Dispose()
 
         Next
 
