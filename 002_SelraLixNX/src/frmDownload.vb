@@ -169,7 +169,7 @@ Public Class frmDownload
                 xMsg &= "サーバに接続できませんでした。" & vbCrLf
                 xMsg &= "URI、ユーザ名、パスワード、あるいはネットワーク環境を確認して下さい。" & vbCrLf & vbCrLf
                 xMsg &= "現在のＰＣ内のデータを利用してこのまま起動を続けます。"
-                MsgBox(xMsg, MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical + MsgBoxStyle.Question, "徒然MyPlan.NX")
+                MsgBox(xMsg, MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical, "徒然MyPlan.NX")
 
         End Select
 
@@ -233,11 +233,11 @@ Public Class frmDownload
         req.UseBinary = True
         req.Method = WebRequestMethods.Ftp.DownloadFile
 
-        Dim ftpFileResponse As FtpWebResponse = req.GetResponse()
-        Dim ftpFileStream As Stream = ftpFileResponse.GetResponseStream()
+        Using ftpFileResponse As FtpWebResponse = req.GetResponse()
+        Using ftpFileStream As Stream = ftpFileResponse.GetResponseStream()
 
         ' FileMode.Create overwrites any existing file of the same name.
-        Dim saveFile As New FileStream(FilePath, FileMode.Create, FileAccess.Write)
+        Using saveFile As New FileStream(FilePath, FileMode.Create, FileAccess.Write)
         Dim buffer(1023) As Byte
 
         While True
@@ -253,6 +253,9 @@ Public Class frmDownload
         saveFile.Close()
         ftpFileStream.Close()
         ftpFileResponse.Close()
+        End Using
+        End Using
+        End Using
 
     End Sub
 
