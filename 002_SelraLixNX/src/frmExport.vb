@@ -150,9 +150,6 @@ Friend Class frmExport
                         flExtension = System.IO.Path.GetExtension(fPath)                'ファイル拡張子を抽出
                         If IsNumeric(flName) AndAlso Len(flName) = 8 AndAlso flExtension = ".dat" Then
                             bodySub(flName)
-                            ' The count includes files whose content is empty, even though bodySub
-                            ' writes nothing for them.
-                            outCtr1 += 1                                                '月の予定データ数のカウント
                         End If
                     Next fPath
                 End If
@@ -190,6 +187,7 @@ Friend Class frmExport
         If strBuff <> "" Then
             strArray = Split(strBuff, vbNewLine)
             Call headerSub(strAddress)                                  '見出し部分の出力
+            outCtr1 += 1                                                '月の予定データ数のカウント
             For i = 0 To strArray.GetUpperBound(0)                      '配列から必要部分を抜き出し、テキストファイルに出力
                 strArray2 = Split(strArray(i), vbTab)
                 ' Pads lines with fewer than three tab-separated fields so that indexes 1 and 2
@@ -209,7 +207,7 @@ Friend Class frmExport
     Private Sub headerSub(ByRef para As String)
         Dim strWeek As String
         ' The weekday name is abbreviated and follows the current culture.
-        strWeek = WeekdayName(Weekday(CDate(para)), True)
+        strWeek = WeekdayName(Weekday(CDate(para)), True, FirstDayOfWeek.Sunday)
         sWriter.WriteLine("■ " & para & "  (" & strWeek & ")")
     End Sub
 
