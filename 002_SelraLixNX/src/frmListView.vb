@@ -487,7 +487,7 @@ Friend Class frmListView
                     ' Red text marks an entry with a notification setting.
                     DataGridView1(1, datarow).Style.ForeColor = IIf(sKickDataTbl(scnt) = "", Color.Black, Color.Red)
                     ' Placeholder text is greyed. On edit it is replaced by an empty box.
-                    If DataGridView1(1, datarow).Value = "（このセルは未入力です）" Then
+                    If sTitleTbl(scnt) = "（このセルは未入力です）" Then
                         DataGridView1(1, datarow).Style.ForeColor = Color.Gray
                     End If
                 Next scnt
@@ -496,7 +496,7 @@ Friend Class frmListView
         Next cnt
         DataGridView1.AutoResizeColumn(0)
         ' Restores the scroll position saved before RowCount was reset.
-        DataGridView1.FirstDisplayedScrollingRowIndex = FirstRowIdx2
+        DataGridView1.FirstDisplayedScrollingRowIndex = Math.Min(FirstRowIdx2, DataGridView1.RowCount - 1)
         ListDispFlag = False
         DataGridView1.Invalidate()
     End Sub
@@ -578,7 +578,7 @@ Friend Class frmListView
         ' oldCellText keeps the full cell value, including the tab and time suffix. It is the
         ' value compared on commit.
         oldCellText = DataGridView1.CurrentCell.Value
-        If DataGridView1.CurrentCell.Value = "（このセルは未入力です）" Then
+        If DataGridView1.CurrentCell.Value.ToString.StartsWith("（このセルは未入力です）" & vbTab) Then
             TextBox1.Text = ""
         Else
             TextBox1.Text = DataGridView1.CurrentCell.Value
@@ -660,9 +660,11 @@ Friend Class frmListView
         If e.RowIndex = -1 Then Exit Sub
         ' Green marks the boundary of today's block. Other boundaries use the base colours.
         Dim penK As New Pen(Color.Green, 1)     '今日の境界線
+        Dim penM2 As New Pen(BaseMiddleColor2, 1)
+        Dim penM As New Pen(BaseMiddleColor, 1)
         Dim datadate As String = DataGridView1.Item(0, e.RowIndex).Tag.ToString.Substring(0, 10)
-        Dim penA As Pen = IIf(CDate(datadate) = Today, penK, New Pen(BaseMiddleColor2, 1))
-        Dim penD As Pen = IIf(CDate(datadate) = Today, penK, New Pen(BaseMiddleColor, 1))
+        Dim penA As Pen = IIf(CDate(datadate) = Today, penK, penM2)
+        Dim penD As Pen = IIf(CDate(datadate) = Today, penK, penM)
         Dim penA2 As Pen = penA
         ' The bottom line of a day's last row turns green when the next row is today, so today's
         ' block is outlined green on top as well.
@@ -690,6 +692,9 @@ Friend Class frmListView
                 Call RightLineDrawEngineSub(e, penD)
                 e.Handled = True
         End Select
+        penK.Dispose()
+        penM2.Dispose()
+        penM.Dispose()
     End Sub
 
     Private Sub BottomLineDrawSub(ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs, ByVal pn As Pen)
