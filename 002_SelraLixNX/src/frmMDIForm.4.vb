@@ -40,7 +40,7 @@ Partial Class frmMDIForm
                         My.Computer.FileSystem.CopyDirectory( _
                             MyPlanPath, USBDrivePlusFolder, _
                             Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, _
-                            Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                            Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
 
                         Cursor.Current = Cursors.Default
                         If EjectFlag = True Then
@@ -49,8 +49,8 @@ Partial Class frmMDIForm
                                 Shell("rundll32.exe shell32.dll,Control_RunDLL hotplug.dll", _
                                     CType(2, AppWinStyle), False, -1)
                         End If
-                        ' With UICancelOption.DoNothing, cancelling the copy dialog raises no
-                        ' exception, so this point is reached on cancel too.
+                        ' With UICancelOption.ThrowException, cancelling the copy dialog raises an
+                        ' exception, so this point is reached only when the copy completes.
                         Return True
                     Catch ex As Exception
                         Cursor.Current = Cursors.Default
