@@ -159,7 +159,7 @@ Partial Friend Class frmMDIForm
 
             Dim j3 As Integer
             For j3 = 4 To 16 Step 2
-                If xlApp.Cells(j3, 1).text = "" And xlApp.Cells(j3, 2).text = "" Then
+                If xlApp.Cells(j3, 3).text = "" And xlApp.Cells(j3, 2).text = "" Then
                     xlApp.Rows(j3).rowheight = 60
                 ElseIf xlApp.Rows(j3).rowheight < 60 Then
                     xlApp.Rows(j3).rowheight = 60
