@@ -91,6 +91,17 @@ Partial Friend Class frmMDIForm
                 End If
                 intT = cnt
             Next
+            If (intR > 3) Then
+                Dim strMemo As String = ""
+                For j As Integer = intDateP To intT
+                    If (My.Forms.frmListView.DataGridView1.Item(1, j).Value <> "") Then
+                        Dim fstart As Integer = strMemo.Length + 1
+                        Dim flength As Integer = My.Forms.frmListView.DataGridView1.Item(1, j).Value.Length
+                        xlsApp.Cells(intR, 2).Characters(fstart, flength).Font.Strikethrough = My.Forms.frmListView.DataGridView1.Item(1, j).Style.Font.Strikeout
+                        strMemo = strMemo & My.Forms.frmListView.DataGridView1.Item(1, j).Value & vbCrLf
+                    End If
+                Next
+            End If
             xlsApp.Range(xlsApp.Cells(3, 1), xlsApp.Cells(intR, 2)).Borders(Excel.XlBordersIndex.xlEdgeTop).Weight = Excel.XlBorderWeight.xlMedium
             xlsApp.Range(xlsApp.Cells(3, 1), xlsApp.Cells(intR, 1)).Borders(Excel.XlBordersIndex.xlEdgeLeft).Weight = Excel.XlBorderWeight.xlMedium
             xlsApp.Range(xlsApp.Cells(3, 2), xlsApp.Cells(intR, 2)).Borders(Excel.XlBordersIndex.xlEdgeRight).Weight = Excel.XlBorderWeight.xlMedium
