@@ -205,6 +205,10 @@ Friend Class frmNoteView
 
         ' When closing to the task tray, the editor and menus are kept for reuse.
         If Not taskTrayFlag Then
+            If fmPageTurn IsNot Nothing Then
+                fmPageTurn.Dispose()
+                fmPageTurn = Nothing
+            End If
             TextBox1.Dispose()
             Md日時未定ContextMenuStrip.TodoClassContextMenuDisposeSub()    '予定データにつけるクラスカラー用の３色の付いたコンテキストメニュー削除
             MdSmallCalendar.SmallClassContextMenuDisposeSub()       '小カレンダーの３色の付いたコンテキストメニュー削除
@@ -262,7 +266,9 @@ Friend Class frmNoteView
 
             ' Text starts at x=52, leaving the left part of the header for the day number and
             ' weekday.
-            TextRenderer.DrawText(e.Graphics, rokuyoString & " " & kinen(0, iii), New Font("メイリオ", 8), New Rectangle(52, 2, e.CellBounds.Width - (25) - (26), e.CellBounds.Height - (7)), Color.Black, TextFormatFlags.Default)
+            Using headerFont As New Font("メイリオ", 8)
+                TextRenderer.DrawText(e.Graphics, rokuyoString & " " & kinen(0, iii), headerFont, New Rectangle(52, 2, e.CellBounds.Width - (25) - (26), e.CellBounds.Height - (7)), Color.Black, TextFormatFlags.Default)
+            End Using
             If YasumiFunc(yyyymmdd(0, iii)) = 1 Then
                 e.Graphics.FillEllipse(Brushes.LightPink, 1, 1, 20, 18)
             End If
@@ -408,6 +414,7 @@ Friend Class frmNoteView
                     'スケジュール再初期化
                     Call Date14InitSub()
                     Call reDisp14Sub()     'スケジュール表示
+                    Call TojitsuRowExpandSub()
                 End If
 
             Case 1
@@ -420,6 +427,7 @@ Friend Class frmNoteView
                     'スケジュール再初期化
                     Call Date14InitSub()
                     Call reDisp14Sub()     'スケジュール表示
+                    Call TojitsuRowExpandSub()
                 End If
         End Select
     End Sub
