@@ -59,10 +59,10 @@ Public Class frmPrint
                 lastPos = 1
         End Select
         Label1.Text = pFirstDate.ToString("yyyy/M/d") & _
-            "（" & Strings.Left(WeekdayName(Weekday(pFirstDate, vbSunday), , FirstDayOfWeek.System), 1) & _
+            "（" & Strings.Left(WeekdayName(Weekday(pFirstDate, vbSunday), , FirstDayOfWeek.Sunday), 1) & _
             "）～ " & _
             pLastDate.ToString("yyyy/M/d") & _
-           "（" & Strings.Left(WeekdayName(Weekday(pLastDate, vbSunday), , FirstDayOfWeek.System), 1) & "）"
+           "（" & Strings.Left(WeekdayName(Weekday(pLastDate, vbSunday), , FirstDayOfWeek.Sunday), 1) & "）"
         '
         TextBox1.Text = fontName1
         TextBox2.Text = fontSize1
@@ -354,7 +354,7 @@ Public Class frmPrint
             If schCount <= 0 Then GoTo continue2
             '
             wdayName = WeekdayName(Weekday(pFirstDate.AddDays(i), _
-                FirstDayOfWeek.Sunday), True, FirstDayOfWeek.System)
+                FirstDayOfWeek.Sunday), True, FirstDayOfWeek.Sunday)
             Call AppendTextToRTB(RichTextBox1, _
                 vbCrLf & "▽ " & pFirstDate.AddDays(i).ToString("yyyy/MM/dd") & " (" & wdayName & ")", _
                 FontStyle.Underline)
@@ -478,7 +478,7 @@ continue2:
     '   サブ　　印刷プリンタ　再設定
     '===============================================
     Private Sub PrinterSettingsSub()
-        PrintDocument1.PrinterSettings.PrinterName = defaultPrinter
+        If Not PrintDocument1.PrinterSettings.IsValid Then PrintDocument1.PrinterSettings.PrinterName = defaultPrinter
         ' Mono's print and preview dialogs leave their controller on the document, so that the
         ' next print or preview of this dialog would go to the last one's: start from a plain one.
         If Type.GetType("Mono.Runtime") IsNot Nothing Then PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
@@ -500,6 +500,7 @@ continue2:
         ' Each print or preview run starts from character 0 with a fresh copy of RichTextBox1,
         ' which EndPrint disposes.
         printPosition = 0
+        pageCtr = 0
         RichTextBoxCls2 = New RichTextBoxCls2
         RichTextBoxCls2.SelectionStart = 0
         RichTextBoxCls2.SelectionLength = 0
