@@ -5,6 +5,7 @@ Partial Friend Class frmTimeView
 
     Public WithEvents TextBox1 As System.Windows.Forms.TextBox
     Public WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Private csFontSaveTbl As New Dictionary(Of Integer, Font())
 
     Private Sub frmTimeView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -292,7 +293,9 @@ Partial Friend Class frmTimeView
                     With DataGridView1.Item(csColIdx, row)
                         If col = CInt(.Tag.ToString.Substring(0, 2)) Then
 
-                            .Style.Font = New Font(.Style.Font, .Style.Font.Style Or FontStyle.Bold)
+                            Dim boldFont As New Font(.Style.Font, .Style.Font.Style Or FontStyle.Bold)
+                            csFontSaveTbl(row) = New Font() {boldFont, .Style.Font}
+                            .Style.Font = boldFont
                         End If
                     End With
                 Next
@@ -326,13 +329,19 @@ Partial Friend Class frmTimeView
                 For row As Integer = 0 To DataGridView1.RowCount - 1
                     With DataGridView1.Item(csColIdx, row)
                         If col = CInt(.Tag.ToString.Substring(0, 2)) Then
-                            ' Clears only the Bold flag and keeps any other style bits.
-                            .Style.Font = New Font(.Style.Font, .Style.Font.Style And Not FontStyle.Bold)
+                            If csFontSaveTbl.ContainsKey(row) AndAlso csFontSaveTbl(row)(0) Is .Style.Font Then
+                                .Style.Font = csFontSaveTbl(row)(1)
+                                csFontSaveTbl(row)(0).Dispose()
+                            Else
+                                ' Clears only the Bold flag and keeps any other style bits.
+                                .Style.Font = New Font(.Style.Font, .Style.Font.Style And Not FontStyle.Bold)
+                            End If
                         End If
                     End With
                 Next
             End If
         End With
+        csFontSaveTbl.Clear()
 
     End Sub
 
