@@ -427,9 +427,9 @@ Partial Class frmTimeView
                     ' dragText is tab-separated: 1 is start time, 2 is end time, and 3..6 are
                     ' title, colour, kick data and completion flag, in ScheduleUpdateSub order.
                     Dim RowPos() As String = Microsoft.VisualBasic.Split(dragText, vbTab, -1)
-                    ' Top-edge resize sets a new start. It is accepted only if the drop row is not
-                    ' below the entry's end row.
-                    If FromRowPos(RowPos(2)) >= rowid Then
+                    ' Top-edge resize sets a new start. It is accepted only if the drop row is
+                    ' strictly above the entry's end row.
+                    If FromRowPos(RowPos(2)) > rowid Then
                         'アンドゥー用に残す
                         'Undo Redo 処理
 
