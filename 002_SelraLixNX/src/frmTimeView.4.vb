@@ -140,7 +140,7 @@ Partial Friend Class frmTimeView
 
         ' Column 0 is the time label column, and row -1 is outside the rows.
         If colIdx = 0 Then Exit Sub
-        If colIdx = DataGridView1.Columns.Count + 1 Then Exit Sub
+        If colIdx = DataGridView1.Columns.Count - 1 Then Exit Sub
         If rowIdx = -1 Then Exit Sub
 
         ' The tag's first two digits are the entry number plus one, and 0 means the cell holds no
@@ -402,9 +402,9 @@ Partial Friend Class frmTimeView
             Select Case DataGridView1.Columns(colIdx + 1).FillWeight()
                 ' A fill weight of 50 marks a narrow column, which gets only the day number.
                 Case 50
-                    DateLbl1(colIdx).Text = yyyymmdd(0, colIdx).ToString("%d") & "(" & Microsoft.VisualBasic.Left(WeekdayName(Weekday(yyyymmdd(0, colIdx)), False, FirstDayOfWeek.System), 1) & ")"
+                    DateLbl1(colIdx).Text = yyyymmdd(0, colIdx).ToString("%d") & "(" & Microsoft.VisualBasic.Left(WeekdayName(Weekday(yyyymmdd(0, colIdx)), False, FirstDayOfWeek.Sunday), 1) & ")"
                 Case Else
-                    DateLbl1(colIdx).Text = yyyymmdd(0, colIdx).ToString("M/d") & "(" & Microsoft.VisualBasic.Left(WeekdayName(Weekday(yyyymmdd(0, colIdx)), False, FirstDayOfWeek.System), 1) & ")"
+                    DateLbl1(colIdx).Text = yyyymmdd(0, colIdx).ToString("M/d") & "(" & Microsoft.VisualBasic.Left(WeekdayName(Weekday(yyyymmdd(0, colIdx)), False, FirstDayOfWeek.Sunday), 1) & ")"
             End Select
             ' With the default first day, Weekday gives 1 for Sunday (red) and 7 for Saturday
             ' (blue).
