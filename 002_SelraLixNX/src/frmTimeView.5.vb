@@ -43,10 +43,12 @@ Partial Friend Class frmTimeView
                 ' just emptied, so the write after the loop does not overwrite it.
                 If lineNo = stringTbl.GetUpperBound(0) Then
                     stringTbl(lineNo) = Mid(strData, idx + 1)
+                    r(0).Dispose()
                     Exit For
                 End If
             End If
             cutWidth += Math.Floor(r(0).GetBounds(gh).Width)
+            r(0).Dispose()
             sb.Append(c)
         Next idx
 
@@ -56,6 +58,7 @@ Partial Friend Class frmTimeView
 
         sb = Nothing
         sf.Dispose()
+        fnt.Dispose()
         gh.Dispose()
 
     End Sub
@@ -302,19 +305,23 @@ Partial Friend Class frmTimeView
                     e.Handled = True
                 End If
         End Select
+        If pen1 IsNot Nothing AndAlso pen1 IsNot Pens.Blue Then pen1.Dispose()
+        If brush1 IsNot Brushes.LightBlue AndAlso brush1 IsNot Brushes.LightSteelBlue Then brush1.Dispose()
+        penH.Dispose()
+        penK.Dispose()
     End Sub
 
 
     Private Sub LeftLabel_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) _
                                 Handles LeftLabel.Paint
         If LoadSw = False Then Exit Sub
-        GradientBrushSub(e, BaseMiddleColor2, BaseColor)
+        GradientBrushSub(New PaintEventArgs(e.Graphics, LeftLabel.ClientRectangle), BaseMiddleColor2, BaseColor)
     End Sub
 
     Private Sub RightLabel_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) _
                                     Handles RightLabel.Paint
         If LoadSw = False Then Exit Sub
-        GradientBrushSub(e, BaseColor, BaseMiddleColor2)
+        GradientBrushSub(New PaintEventArgs(e.Graphics, RightLabel.ClientRectangle), BaseColor, BaseMiddleColor2)
     End Sub
 
 
