@@ -261,6 +261,7 @@ Partial Friend Class frmTimeView
     End Sub
 
     Private Sub doMiteiViewEnterSub(ByVal para As String)
+        Dim saved As Boolean = False
         If para.ToLower = "enter" Then
             '新しいテキストと比べて異なる場合にデータとの連結を行う
             If TextBox3.Text <> oldCellText Then
@@ -268,7 +269,13 @@ Partial Friend Class frmTimeView
                 ' redrawn only when something was saved.
                 CellEndEditSub(MiteiCurCol, MiteiPosIdx, TabCrlfDeleteSub(TextBox3))
                 disp7Sub2(1)                                'スケジュールの再描画
+                saved = True
             End If
+        End If
+
+        ' A blank row appended for a new entry is removed again when nothing was saved.
+        If Not saved AndAlso MiteiPosIdx = -1 AndAlso MiteiDGView.RowCount > 0 Then
+            MiteiDGView.RowCount = MiteiDGView.RowCount - 1
         End If
 
         oldCellText = ""
