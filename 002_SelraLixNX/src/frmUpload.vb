@@ -57,11 +57,17 @@ Public Class frmUpload
                 'フォルダ作成
                 Label1.Text = "FTPサイトにアップロード用フォルダ作成中"
                 Application.DoEvents()
-                FtpMakeFolderSub(ftpFullUrl)
+                Try
+                    FtpMakeFolderSub(ftpFullUrl)
 
-                ' アップロード
-                'データを圧縮してアップロード
-                CompressAndFtpUploadSub()
+                    ' アップロード
+                    'データを圧縮してアップロード
+                    CompressAndFtpUploadSub()
+                Catch ex As Exception
+                    Me.Cursor = Cursors.Default
+                    MsgBox("アップロード用フォルダを作成できませんでした。" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "徒然MyPlan.NX")
+                    Me.Result = False
+                End Try
 
             Case 2
 
@@ -73,7 +79,7 @@ Public Class frmUpload
                 msg &= "サーバに接続できませんでした。" & vbCrLf
                 msg &= "URI、ユーザ名、パスワード、あるいはネットワーク環境を確認して下さい。" & vbCrLf & vbCrLf
                 msg &= "アップロードを中止します。"
-                MsgBox(msg, MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground, "徒然MyPlan.NX")
+                MsgBox(msg, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "徒然MyPlan.NX")
                 Me.Result = False
 
         End Select
@@ -186,7 +192,7 @@ Public Class frmUpload
                 msg2 &= "FTPサイトに不完全なデータが残っている可能性があります。" & vbCrLf
                 msg2 &= "この状態でダウンロードを行なうとデータが破壊される危険がありますので"
                 msg2 &= "次回の徒然MyPlan.NXの起動時にはダウンロードを行わずに起動することをお勧めします。"
-                MsgBox(msg2 & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "徒然MyPlan.NX")
+                MsgBox(msg2 & vbCrLf & vbCrLf & exp.Message, MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "徒然MyPlan.NX")
 
             End Try
             Me.Result = False
@@ -308,19 +314,23 @@ Public Class frmUpload
         req.Method = WebRequestMethods.Ftp.UploadFile
 
         Dim reqStream As System.IO.Stream = req.GetRequestStream
-        ' ファイルを読み込みながらストリームに書き込む
-        Dim fs As New System.IO.FileStream(fPath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-        Dim buffer(1023) As Byte
-        While True
-            Dim readSize As Integer = fs.Read(buffer, 0, buffer.Length)
-            If readSize = 0 Then
-                Exit While
-            End If
+        Dim fs As System.IO.FileStream = Nothing
+        Try
+            ' ファイルを読み込みながらストリームに書き込む
+            fs = New System.IO.FileStream(fPath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            Dim buffer(1023) As Byte
+            While True
+                Dim readSize As Integer = fs.Read(buffer, 0, buffer.Length)
+                If readSize = 0 Then
+                    Exit While
+                End If
 
-            reqStream.Write(buffer, 0, readSize)
-        End While
-        fs.Close()
-        reqStream.Close()
+                reqStream.Write(buffer, 0, readSize)
+            End While
+        Finally
+            If fs IsNot Nothing Then fs.Close()
+            reqStream.Close()
+        End Try
 
         ' The transfer completes only after the request stream is closed; the response confirms
         ' it.
