@@ -165,8 +165,12 @@ Module MdDragAndDrop操作
                 Dim chkRowIdx As Integer = CType(frmListView.DataGridView1.HitTest(pos.X, pos.Y).RowIndex, Integer)
                 ' The first 10 characters of the column-0 Tag are read as the row's date. A drop
                 ' onto the same date the item came from is refused.
-                Dim chkDate As Date = CType(frmListView.DataGridView1.Item(0, chkRowIdx).Tag.ToString.Substring(0, 10), Date)
-                e.Effect = CType(IIf(dragDate = chkDate, DragDropEffects.None, DragDropEffectSet(e)), DragDropEffects)
+                If chkRowIdx < 0 OrElse frmListView.DataGridView1.Item(0, chkRowIdx).Tag Is Nothing Then
+                    e.Effect = DragDropEffects.None
+                Else
+                    Dim chkDate As Date = CType(frmListView.DataGridView1.Item(0, chkRowIdx).Tag.ToString.Substring(0, 10), Date)
+                    e.Effect = CType(IIf(dragDate = chkDate, DragDropEffects.None, DragDropEffectSet(e)), DragDropEffects)
+                End If
             Else
                 e.Effect = CType(DragDropEffectSet(e), DragDropEffects)
             End If
@@ -247,7 +251,7 @@ Module MdDragAndDrop操作
         Dim pos As Point = Md日時未定Schedule.TodoDGView.PointToClient(New Point(e.X, e.Y))
         Dim chkRowIdx As Integer = CType(Md日時未定Schedule.TodoDGView.HitTest(pos.X, pos.Y).RowIndex, Integer)
         drgAry = Split(dragText, vbTab)                                       ' データをタブ毎に切り分け
-        If drgAry(0) = "*" Then                                'マークの確認"*"が付いた
+        If drgAry(0) = "*" AndAlso chkRowIdx >= 0 Then                                'マークの確認"*"が付いた
             If Not kickTimeMailSending() Then
                 doDrop2 = True
                 If dragDGView Is Md日時未定Schedule.TodoDGView Then
