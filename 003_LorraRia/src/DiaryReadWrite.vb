@@ -35,14 +35,17 @@ Public Class DiaryReadWrite
             ReDim b(fileLength - 1)
             buFileNo = FreeFile()
             FileOpen(buFileNo, cryptWorkFile, OpenMode.Binary)
-            fileNo = FreeFile()
-            FileOpen(fileNo, fName, OpenMode.Binary)
-            FileGet(buFileNo, b)
-            For getcnt = 0 To fileLength - 1
-                b(getcnt) = b(getcnt) Xor &HFF
-            Next getcnt
-            FilePut(fileNo, b)
-            FileClose(buFileNo, fileNo)
+            Try
+                fileNo = FreeFile()
+                FileOpen(fileNo, fName, OpenMode.Binary)
+                FileGet(buFileNo, b)
+                For getcnt = 0 To fileLength - 1
+                    b(getcnt) = b(getcnt) Xor &HFF
+                Next getcnt
+                FilePut(fileNo, b)
+            Finally
+                FileClose(buFileNo, fileNo)
+            End Try
         Else
             ffile = FreeFile()
             FileOpen(ffile, fName, OpenMode.Binary)
@@ -69,7 +72,11 @@ Public Class DiaryReadWrite
             End Try
         Else
             Call cryptSub(datFile, cryptWorkFile)
-            RTB1.LoadFile(cryptWorkFile)
+            Try
+                RTB1.LoadFile(cryptWorkFile)
+            Catch ex As Exception
+                RTB1.LoadFile(cryptWorkFile, RichTextBoxStreamType.PlainText)
+            End Try
             Kill(cryptWorkFile)
         End If
     End Sub
