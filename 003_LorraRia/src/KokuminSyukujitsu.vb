@@ -201,7 +201,7 @@ Public Class KokuminSyukujitsu
             If mmdd = "08/09" Then
                 Syukujitsu = "振替休日"
             End If
-        ElseIf mmdd = "08/11" Then
+        ElseIf yyyy >= 2016 AndAlso mmdd = "08/11" Then
             Syukujitsu = "山の日"
         End If
 
@@ -389,7 +389,7 @@ Public Class KokuminSyukujitsu
                     Syukujitsu = "振替休日"
                 End If
             Case "08/12"
-                If yyyy <> 2020 AndAlso yyyy <> 2021 AndAlso CDate(yyyy & "/08/11").DayOfWeek = System.DayOfWeek.Sunday Then
+                If yyyy >= 2016 AndAlso yyyy <> 2020 AndAlso yyyy <> 2021 AndAlso CDate(yyyy & "/08/11").DayOfWeek = System.DayOfWeek.Sunday Then
                     Syukujitsu = "振替休日"
                 End If
             Case "04/30"
