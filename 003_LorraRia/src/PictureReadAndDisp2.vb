@@ -57,6 +57,7 @@ Public Class PictureReadAndDisp2
 
                 picImage(Ct1) = Nothing
                 picThumbs(Ct1) = Nothing
+                picComment(Ct1) = Nothing
 
                 picFileName(Ct1) = System.IO.Path.GetFileName(picPath(Ct1))
 
@@ -64,8 +65,8 @@ Public Class PictureReadAndDisp2
                 ' Must run after NormalPicGetSub, because a missing thumbnail falls back to the
                 ' picImage already loaded.
                 Call ThumbsPicGetSub(thumbsPathW, picPath(Ct1), picThumbs(Ct1), picImage(Ct1))
-                ' The comment key is the bare file name. When the key is absent, the entry keeps
-                ' whatever value it already held.
+                ' The comment key is the bare file name. When the key is absent, the entry is
+                ' left as Nothing.
                 Call PicCommentGetSub(picFileName(Ct1), picComment(Ct1), folderPathW & Hizuke & ".txt")
 
             Next Ct1
@@ -244,10 +245,12 @@ Public Class PictureReadAndDisp2
         Try
             '1work　指定したパスのファイルを見にいく
             fsr = New System.IO.FileStream(picpath, IO.FileMode.Open, IO.FileAccess.Read)
-
-            '２．Image　fsr作成したストリームをImegeに渡し、picture作成
-            picImage = Image.FromStream(fsr, True, True)       '*** Imageクラスで作成する時pictureイメージを作成する *** 
-            fsr.Close()
+            Try
+                '２．Image　fsr作成したストリームをImegeに渡し、picture作成
+                picImage = Image.FromStream(StreamToMemory(fsr), True, True)       '*** Imageクラスで作成する時pictureイメージを作成する *** 
+            Finally
+                fsr.Close()
+            End Try
 
         Catch ex As Exception
 
@@ -287,9 +290,12 @@ Public Class PictureReadAndDisp2
             Try
                 ' A thumbnail that exists but cannot be read gives loadFail, not the full image.
                 fstmp = New System.IO.FileStream(thumbsPicPathW, IO.FileMode.Open, IO.FileAccess.Read)
-                'Filestream を使って高速読込
-                picThumbs = Image.FromStream(fstmp, True, True)
-                fstmp.Close()
+                Try
+                    'Filestream を使って高速読込
+                    picThumbs = Image.FromStream(StreamToMemory(fstmp), True, True)
+                Finally
+                    fstmp.Close()
+                End Try
 
                 '②～ファイル読み込み失敗の場合は、エラー画像とする
 
@@ -304,5 +310,12 @@ Public Class PictureReadAndDisp2
 
     End Sub
 
+
+    Private Shared Function StreamToMemory(ByVal fs As FileStream) As MemoryStream
+        Dim ms As New MemoryStream()
+        fs.CopyTo(ms)
+        ms.Position = 0
+        Return ms
+    End Function
 
 End Class
