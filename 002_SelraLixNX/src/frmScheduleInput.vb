@@ -303,7 +303,7 @@ Friend Class frmScheduleInput
     Public Sub yoteiDispSub()
         Dim i As Integer
         ' WeekdayName is 1-based, while DayOfWeek counts from 0.
-        Me.Text = Space(5) & yyyymmdd(tukiSave - 1, idxSave).ToString("yyyy年M月d日") & "（" & WeekdayName(CInt(yyyymmdd(tukiSave - 1, idxSave).DayOfWeek + 1)).Substring(0, 1) & "）"
+        Me.Text = Space(5) & yyyymmdd(tukiSave - 1, idxSave).ToString("yyyy年M月d日") & "（" & WeekdayName(CInt(yyyymmdd(tukiSave - 1, idxSave).DayOfWeek + 1), , FirstDayOfWeek.Sunday).Substring(0, 1) & "）"
 
         For i = 0 To DataGridView1.RowCount - 1
             DataGridView1.Item(0, i).Value = i + 1

@@ -18,7 +18,7 @@ Public Class frmScheduleInput2
         Me.BackColor = BaseMiddleColor2
         Me.Location = position
         ' WeekdayName is 1-based, while DayOfWeek counts from 0.
-        Me.Text = yyyymmdd(0, colIdx).ToString("yyyy年M月d日") & "（" & WeekdayName(CInt(yyyymmdd(0, colIdx).DayOfWeek + 1)).Substring(0, 1) & "）"
+        Me.Text = yyyymmdd(0, colIdx).ToString("yyyy年M月d日") & "（" & WeekdayName(CInt(yyyymmdd(0, colIdx).DayOfWeek + 1), , FirstDayOfWeek.Sunday).Substring(0, 1) & "）"
 
         timeComboSetSub(ComboBox1)
         timeComboSetSub(ComboBox2)
