@@ -108,7 +108,7 @@ Public Class frmCopyFromUSB
 
     ''' <summary>
     ''' Copies the data folder from the given drive's root folder into MyPlanPath. Returns True only when
-    ''' the copy step was reached, and False when the overlap check fails or the user cancels a
+    ''' the copy finished, and False when the overlap check fails, the user cancels the copy or a
     ''' retry prompt.
     ''' </summary>
     Public Function CopyFromUSBFunction(ByVal USBDriveChar As String, ByVal EjectFlag As Boolean) As Boolean
@@ -124,10 +124,15 @@ Public Class frmCopyFromUSB
                         '存在していれば一度削除
                         My.Computer.FileSystem.DeleteDirectory(MyPlanPath, FileIO.DeleteDirectoryOption.DeleteAllContents)
                     End If
-                    ' With DoNothing, a user cancel in the shell copy dialog raises no exception,
-                    ' so the code still goes on to refresh and return True.
-                    My.Computer.FileSystem.CopyDirectory(USBPath, MyPlanPath, _
-                                                         showUI:=FileIO.UIOption.AllDialogs, onUserCancel:=FileIO.UICancelOption.DoNothing)
+                    ' With ThrowException, a user cancel in the shell copy dialog raises an
+                    ' exception, so a cancelled copy returns False instead of reporting success.
+                    Try
+                        My.Computer.FileSystem.CopyDirectory(USBPath, MyPlanPath, _
+                                                             showUI:=FileIO.UIOption.AllDialogs, onUserCancel:=FileIO.UICancelOption.ThrowException)
+                    Catch ex As OperationCanceledException
+                        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                        Return False
+                    End Try
 
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                     If EjectFlag = True Then
