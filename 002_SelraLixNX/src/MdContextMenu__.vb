@@ -23,8 +23,9 @@ Module MdContextMenu操作
     '戻り値：      なし
     '----------------------------------------------------------------------------
     Public Sub kanryoTextSetSub(ByVal dgvCell As DataGridViewCell, ByRef csKanryo As ToolStripMenuItem)
-        ' A cell that is empty or holds the input placeholder has nothing to mark as done.
-        If dgvCell.Value = "" Or dgvCell.Value = "（このセルは未入力です）" Then
+        ' A cell that is empty or holds the input placeholder (in the list view followed by its tab)
+        ' has nothing to mark as done.
+        If dgvCell.Value = "" Or dgvCell.Value = "（このセルは未入力です）" Or dgvCell.Value = "（このセルは未入力です）" & vbTab Then
             csKanryo.Enabled = False
             csKanryo.Text = "完了"
         Else
@@ -223,7 +224,7 @@ Module MdContextMenu操作
                 text1 = frmListView.DataGridView1(1, csDgvRowIdx).Value
 
                 '「行追加」の使用可否
-                frmListView.csInsert50.Enabled = IIf(text1 = "" Or text1 = "（このセルは未入力です）", False, True)
+                frmListView.csInsert50.Enabled = IIf(text1 = "" Or text1 = "（このセルは未入力です）" & vbTab, False, True)
 
                 frmListView.csDelete50.Enabled = frmListView.csInsert50.Enabled
                 frmListView.csCopy50.Enabled = frmListView.csInsert50.Enabled
@@ -265,7 +266,7 @@ Module MdContextMenu操作
         ' Finds the first placeholder row at or below the clicked grid row, which is the row just
         ' inserted. If none is found, no text box is opened.
         For i = csDgvRowIdx To frmListView.DataGridView1.RowCount - 1
-            If frmListView.DataGridView1(1, i).Value = "（このセルは未入力です）" Then
+            If frmListView.DataGridView1(1, i).Value.ToString.StartsWith("（このセルは未入力です）" & vbTab) Then
                 InputRowIdx = i
                 Exit For
             End If
