@@ -135,12 +135,15 @@ Public Class EditTests
     Public Sub InputDialogAddsChangesAndDeletesRows()
         Prepare(1)
         Dim day = Today.AddDays(7)
-        WriteDay(day, "A|am 9:00|am10:00|0||0", "B|||0||0")
+        WriteDay(day, "A|am 9:00|am10:00|2||0", "B|||0||0")
         Run(Sub(m)
                 Dim nv = DirectCast(m.ActiveMdiChild, frmNoteView)
                 Dim g = nv.DGView1(Idx(day))
                 Ui.Answer("frmScheduleInput", Sub(f)
                                                   Dim d = DirectCast(f, frmScheduleInput).DataGridView1
+                                                  ' the palette closed without a button keeps the class
+                                                  Ui.Answer("frmColorSelect", Sub(c) c.Close())
+                                                  ContentClick(d, 4, 0)
                                                   d.Item(3, 0).Value = "A2"
                                                   ContentClick(d, 6, 1)
                                                   d.Item(1, 2).Value = "pm 1:00"
@@ -162,7 +165,7 @@ Public Class EditTests
                 Assert.Contains("A2", g.Item(0, 0).Value.ToString)
             End Sub)
         Assert.Contains(Ui.Seen, Function(s) s.Contains("スケジュールが入力されていない行があります"))
-        Assert.Equal("A2|am 9:00|am10:00|0||0;C|pm 1:00||3|5分前|0", ReadDay(day))
+        Assert.Equal("A2|am 9:00|am10:00|2||0;C|pm 1:00||3|5分前|0", ReadDay(day))
         Dim kick As New XmlDocument
         kick.Load(Path.Combine(root, "kickTimeXmlFile.xml"))
         Assert.Equal("C", kick.SelectSingleNode("//日付[@date='" & day.ToString("yyyy/M/d") & "']/予定内容").InnerText)
@@ -265,6 +268,8 @@ Public Class EditTests
                                                End Sub)
                 RightClick(g, col, 44)
                 Click(tv.csInput7)
+                ' the hours column opens no menu
+                RightClick(g, 0, 44)
             End Sub)
         Assert.Equal("会議|am 9:00|am10:00|0||0;茶|am11:00|am11:15|0||0", ReadDay(Today))
         Finish()
@@ -430,11 +435,17 @@ Public Class EditTests
                 Next
                 redone = state()
                 undoOn.Add(m.tsRedo.Enabled)
+                ' a new edit after two undos leaves nothing to redo
+                Click(m.tsUndo)
+                Click(m.tsUndo)
+                RightClick(g2, 0, 0)
+                Click(nv.csCut14)
+                undoOn.Add(m.tsRedo.Enabled)
             End Sub)
         Assert.Equal({"T|||0||0", "C|||0||0;A|am 9:00|am10:00|0||0", ""}, edited)
         Assert.Equal(before, undone)
         Assert.Equal(edited, redone)
-        Assert.Equal({False, False, False}, undoOn)
+        Assert.Equal({False, False, False, False}, undoOn)
         Assert.Contains("A", shownAfterUndo)
         Finish()
     End Sub

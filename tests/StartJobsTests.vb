@@ -199,6 +199,9 @@ Public Class StartJobsTests
                                             Assert.True(m.NotifyIcon1.Visible)
                                             Assert.Same(m.ContextMenuStrip4, m.NotifyIcon1.ContextMenuStrip)
                                             Assert.True(calendarOpen())
+                                            ' this month's days in white, those of the months around it in gray
+                                            Dim days = Application.OpenForms.OfType(Of frmDesktopCalendar)().First().Controls.OfType(Of Label)().Where(Function(l) IsNumeric(l.Text))
+                                            Assert.Contains(Color.White, days.Select(Function(l) l.ForeColor))
                                             ' 元のサイズに戻す
                                             m.cmNotifyReturn.PerformClick()
                                             PumpUntil(Function() m.Visible AndAlso m.WindowState = FormWindowState.Normal)

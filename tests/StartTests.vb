@@ -77,5 +77,18 @@ Public Class StartTests
         Assert.Equal(0, Ui.Pending)
         Assert.Equal("frmNoteView", secondView)
         Assert.False(LicensekeyCheckFunction())
+
+        ' a settings file that does not load: the message, then settings are kept anew
+        File.WriteAllText(Path.Combine(root, "MyPlanNxRegInfoXmlFile.xml"), "<MyPlanNxRegInfoRoot>")
+        Ui.Answer("MessageBoxForm", Sub(f)
+                                        Assert.Contains("RegInfoXMLファィルが壊れているようです", Ui.MessageText(f))
+                                        Ui.Click("OK")(f)
+                                    End Sub)
+        AnswerLicence()
+        RunProgram(Sub(m) DirectCast(m.ActiveMdiChild, frmNoteView).tsTodoVisibleBtn.PerformClick())
+        Assert.Equal(0, Ui.Pending)
+        Dim reg As New XmlDocument
+        reg.Load(Path.Combine(root, "MyPlanNxRegInfoXmlFile.xml"))
+        Assert.NotNull(reg.SelectSingleNode("/MyPlanNxRegInfoRoot/Startup[@key='TodoVisibleFlag']"))
     End Sub
 End Class

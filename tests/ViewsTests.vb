@@ -51,10 +51,10 @@ Public Class ViewsTests
         Return String.Concat(Enumerable.Range(0, g.RowCount).Select(Function(r) CStr(g(col, r).Value)))
     End Function
 
-    ''' <summary>A left click on a cell, or a press there and a release on toRow; a row past the last
-    ''' clicks the empty space below the rows. The point is where the grid's own HitTest finds the
+    ''' <summary>A click on a cell (left unless told), or a press there and a release on toRow; a
+    ''' row past the last clicks the empty space below the rows. The point is where the grid's own HitTest finds the
     ''' row among those shown (Mono's cell rectangles are off for a scrolled grid).</summary>
-    Private Shared Sub ClickCell(g As DataGridView, col As Integer, row As Integer, Optional toRow As Integer = -1)
+    Private Shared Sub ClickCell(g As DataGridView, col As Integer, row As Integer, Optional toRow As Integer = -1, Optional button As MouseButtons = MouseButtons.Left)
         Dim x = g.GetColumnDisplayRectangle(col, False).X + 5
         Dim at = Function(r As Integer)
                      If r >= g.RowCount Then
@@ -63,9 +63,9 @@ Public Class ViewsTests
                      Return New Point(x, Enumerable.Range(0, g.Height).First(Function(y) g.HitTest(x, y).RowIndex = r) + 2)
                  End Function
         Dim p0 = at(row), p1 = at(If(toRow < 0, row, toRow))
-        Raise(g, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, p0.X, p0.Y, 0))
-        Raise(g, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, p1.X, p1.Y, 0))
-        Raise(g, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, p1.X, p1.Y, 0))
+        Raise(g, "OnMouseDown", New MouseEventArgs(button, 1, p0.X, p0.Y, 0))
+        Raise(g, "OnMouseMove", New MouseEventArgs(button, 0, p1.X, p1.Y, 0))
+        Raise(g, "OnMouseUp", New MouseEventArgs(button, 1, p1.X, p1.Y, 0))
     End Sub
 
     ''' <summary>Types into the input box laid over the cell and ends with Enter (ChrW(13)) or Esc (ChrW(27)).</summary>
@@ -192,6 +192,10 @@ Public Class ViewsTests
                      ClickCell(tv.DGView1(t), 0, 1)      ' the untimed entries over the chart
                      Type(tv.TextBox3, "終日", ChrW(13))
                      Assert.Equal({"朝", "今日", "ノート", "終日"}, Titles(root, Today))
+                     ' a new row left empty goes again
+                     ClickCell(tv.DGView1(t), 0, 2)
+                     Type(tv.TextBox3, "", ChrW(27))
+                     Assert.Equal(2, tv.DGView1(t).RowCount)
 
                      ' list view: an empty day's row, then an entry's row
                      ClickItem(m.tsListView)
@@ -205,6 +209,15 @@ Public Class ViewsTests
                      Assert.Equal({"リスト変更"}, Titles(root, Today.AddDays(2)))
                      ClickCell(lv.DataGridView1, 1, rowOf(Today.AddDays(1)))
                      Type(lv.TextBox1, "取消", ChrW(27))
+                     ' 行の挿入と入力ﾎﾞｯｸｽ: an empty box over the new row, whose placeholder stays in gray
+                     ClickCell(lv.DataGridView1, 1, rowOf(Today.AddDays(3)), , MouseButtons.Right)
+                     ClickItem(lv.csInsertAndInputBox50)
+                     lv.ContextMenuStrip1.Close()
+                     Type(lv.TextBox1, "", ChrW(27))
+                     Assert.Equal(Color.Gray, lv.DataGridView1(1, rowOf(Today.AddDays(3))).Style.ForeColor)
+                     ClickCell(lv.DataGridView1, 1, rowOf(Today.AddDays(3)))
+                     Assert.Equal("", lv.TextBox1.Text)
+                     Type(lv.TextBox1, "", ChrW(27))
 
                      ' 2Days view: a new row under tomorrow's; an emptied entry is deleted
                      ClickItem(m.ts2DaysView)
