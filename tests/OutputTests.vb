@@ -301,12 +301,13 @@ Public Class OutputTests
                                             AllControls(f).First(Function(c) c.Text = "新しいファイル.txt").Text = outFile
                                             Ui.Click("Save")(f)
                                         End Sub)
+                ' once the export has ended (its DoEvents would otherwise run this step before it)
                 Ui.Answer("frmExport", Sub(f)
                                            Dim ex = DirectCast(f, frmExport)
                                            labels = {ex.Label1.Text, ex.Label2.Text, ex.Label3.Text}
                                            If editor Then ClickItem(ex.tsEditor)
                                            ClickItem(ex.tsClose)
-                                       End Sub)
+                                       End Sub, Function(f) DirectCast(f, frmExport).tsEditor.Enabled)
                 ClickItem(m.mnExport)
             End Sub)
         Assert.Equal(0, Ui.Pending)

@@ -3,12 +3,13 @@
 ''' (MessageBoxForm for a message box) and acts on it, in order.
 ''' </summary>
 Public Module Ui
-    Private ReadOnly steps As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
+    Private ReadOnly steps As New Queue(Of Tuple(Of String, Action(Of Form), Func(Of Form, Boolean)))
     Private WithEvents tick As Timer
     Public ReadOnly Seen As New List(Of String)
 
-    Public Sub Answer(formType As String, action As Action(Of Form))
-        steps.Enqueue(New KeyValuePair(Of String, Action(Of Form))(formType, action))
+    ''' <summary>ready, where given, holds the step back until the open form meets it.</summary>
+    Public Sub Answer(formType As String, action As Action(Of Form), Optional ready As Func(Of Form, Boolean) = Nothing)
+        steps.Enqueue(Tuple.Create(formType, action, ready))
         If tick Is Nothing Then
             tick = New Timer With {.Interval = 50}
         End If
@@ -46,18 +47,18 @@ Public Module Ui
         Dim want = steps.Peek()
         If Environment.GetEnvironmentVariable("UI_TRACE") <> "" Then
             For Each f As Form In Application.OpenForms
-                Console.Error.WriteLine("want " & want.Key & " open: " & f.GetType().Name & " " & f.Visible & " " & MessageText(f).Replace(vbLf, "|"))
+                Console.Error.WriteLine("want " & want.Item1 & " open: " & f.GetType().Name & " " & f.Visible & " " & MessageText(f).Replace(vbLf, "|"))
             Next
         End If
         For Each f As Form In Application.OpenForms
-            If f.GetType().Name = want.Key AndAlso f.Visible Then
+            If f.GetType().Name = want.Item1 AndAlso f.Visible AndAlso (want.Item3 Is Nothing OrElse want.Item3(f)) Then
                 steps.Dequeue()
                 Seen.Add(f.GetType().Name & ":" & f.Text & ":" & MessageText(f))
                 ' Mono makes the active form the owner of a message box or dialog and never
                 ' disposes it; its finalizer would lay out that (maybe disposed) owner at exit and
                 ' crash the run.
                 f.Owner = Nothing
-                f.BeginInvoke(want.Value, f)
+                f.BeginInvoke(want.Item2, f)
                 Exit Sub
             End If
         Next
