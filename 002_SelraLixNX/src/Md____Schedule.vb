@@ -195,11 +195,11 @@ Module Md日時未定Schedule
                     idx = idx + 1
                     ReDim Preserve sb(idx)
                     Select Case Sort
-                        Case 1  '行動予定順
+                        Case 1  '発生日順
                             ' The sort key is put first in the joined string and the other fields
                             ' follow as tie-breakers. Array.Sort then orders the whole line.
                             sb(idx) = dataRow(1) & TB & dataRow(2) & TB & dataRow(0) & TB & dataRow(3) & TB & dataRow(4) & TB & dataRow(5)
-                        Case 2  '発生日順
+                        Case 2  '行動予定順
                             sb(idx) = dataRow(2) & TB & dataRow(1) & TB & dataRow(0) & TB & dataRow(3) & TB & dataRow(4) & TB & dataRow(5)
                         Case Else  '標準
                             '一次元配列に行の列結合データを代入(各列Tabで結合)
@@ -236,10 +236,10 @@ Module Md日時未定Schedule
                         '一次元配列に代入する値をタブ区切りに分解
                         dataRow = Split(sb(j), TB)
                         Select Case Sort
-                            Case 1  '行動予定順
+                            Case 1  '発生日順
                                 TodoDGView.Item(0, j).Value = dataRow(0)
                                 TodoDGView.Item(1, j).Value = dataRow(1)
-                            Case Else  '発生日順
+                            Case Else  '行動予定順
                                 TodoDGView.Item(0, j).Value = dataRow(1)
                                 TodoDGView.Item(1, j).Value = dataRow(0)
                         End Select
@@ -352,13 +352,13 @@ Module Md日時未定Schedule
                 tsSort2.Enabled = True
                 tsSort3.Enabled = True
             Case "tsSort2"
-                TodoReadAndDispSub(1) '行動予定順
+                TodoReadAndDispSub(1) '発生日順
                 TodoDGView.ReadOnly = True
                 tsSort1.Enabled = True
                 tsSort2.Enabled = False
                 tsSort3.Enabled = True
             Case "tsSort3"
-                TodoReadAndDispSub(2) '発生日順
+                TodoReadAndDispSub(2) '行動予定順
                 TodoDGView.ReadOnly = True
                 tsSort1.Enabled = True
                 tsSort2.Enabled = True
