@@ -1,5 +1,5 @@
 ''' <summary>
-''' The program's data files as jobs.md §4 gives them: a day's entries in yyyyMM\yyyyMMdd.dat under
+''' The program's data files: a day's entries in yyyyMM\yyyyMMdd.dat under
 ''' the data folder, Shift_JIS with every byte XOR 0xFF (so is todoDataFile.dat), one record an entry.
 ''' </summary>
 Public Module DayFiles

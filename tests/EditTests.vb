@@ -128,7 +128,7 @@ Public Class EditTests
         End Try
     End Sub
 
-    ' Job 2: 「入力ダイアログを開く」 in the note view; a row is changed, one deleted, one added with a
+    ' 「入力ダイアログを開く」 in the note view; a row is changed, one deleted, one added with a
     ' class and a reminder; a row with a time but no text is refused first. (Future days: reminders
     ' of the past are dropped at exit.)
     <Fact>
@@ -172,7 +172,7 @@ Public Class EditTests
         Finish()
     End Sub
 
-    ' Job 2: the reminder dropdown's items are as high as the cell's font, so that Mono draws them.
+    ' The reminder dropdown's items are as high as the cell's font, so that Mono draws them.
     <Fact>
     Public Sub InputDialogReminderItemsAreAsHighAsTheirFont()
         Prepare(1)
@@ -197,7 +197,7 @@ Public Class EditTests
         Finish()
     End Sub
 
-    ' Job 2: deleting the only row empties the day (the file and its reminder go).
+    ' Deleting the only row empties the day (the file and its reminder go).
     <Fact>
     Public Sub InputDialogEmptiesADayWhoseRowsAreAllDeleted()
         Prepare(1)
@@ -219,7 +219,7 @@ Public Class EditTests
         Finish()
     End Sub
 
-    ' Job 2: a title typed as the only change, its cell not left before 保存 (Mono commits no
+    ' A title typed as the only change, its cell not left before 保存 (Mono commits no
     ' edit as it is typed): 保存 is enabled and saves it.
     <Fact>
     Public Sub InputDialogSavesTheCellBeingTyped()
@@ -243,7 +243,7 @@ Public Class EditTests
         Finish()
     End Sub
 
-    ' Job 3: a range 9:00-10:00 dragged in the time view, then 「入力」 of its menu (frmScheduleInput2);
+    ' A range 9:00-10:00 dragged in the time view, then 「入力」 of its menu (frmScheduleInput2);
     ' then 「入力」 on a cell outside that range.
     <Fact>
     Public Sub TimeRangeInputWritesOneEntry()
@@ -275,7 +275,7 @@ Public Class EditTests
         Finish()
     End Sub
 
-    ' Job 5 and 22: a menu is hidden before the dialog that its item opens (Mono left it drawn over
+    ' A menu is hidden before the dialog that its item opens (Mono left it drawn over
     ' the dialog, where it took the dialog's clicks).
     <Fact>
     Public Sub MenusAreHiddenBeforeTheDialogsTheyOpen()
@@ -300,7 +300,7 @@ Public Class EditTests
         Finish()
     End Sub
 
-    ' Job 5: the note view's context menu: reminder, class, done, copy/paste, cut/paste, done reset,
+    ' The note view's context menu: reminder, class, done, copy/paste, cut/paste, done reset,
     ' delete; the copy carries the Japanese reminder text through the clipboard.
     <Fact>
     Public Sub ContextMenuEditsAnEntry()
@@ -340,7 +340,7 @@ Public Class EditTests
         Finish()
     End Sub
 
-    ' Job 7: day to day (move), with Ctrl to the small calendar (copy), to-do pane to day and back.
+    ' Day to day (move), with Ctrl to the small calendar (copy), to-do pane to day and back.
     <Fact>
     Public Sub DragAndDropMovesAndCopiesEntries()
         Prepare(1)
@@ -369,7 +369,7 @@ Public Class EditTests
         Finish()
     End Sub
 
-    ' Job 7: the time view's own grid: an entry moved to another day and hour, then its end dragged;
+    ' The time view's own grid: an entry moved to another day and hour, then its end dragged;
     ' an untimed entry dropped on its own day's untimed list stays.
     <Fact>
     Public Sub TimeViewDragMovesAndResizesAnEntry()
@@ -394,7 +394,7 @@ Public Class EditTests
         Finish()
     End Sub
 
-    ' Job 8: four edits (dialog, cut, two drags) undone with tsUndo and redone with 編集→やり直す.
+    ' Four edits (dialog, cut, two drags) undone with tsUndo and redone with 編集→やり直す.
     <Fact>
     Public Sub UndoAndRedoStepThroughTheEdits()
         Prepare(1)

@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 Imports SelraLix.NX
 
 ''' <summary>
-''' Output (issue 8): printing and its preview, Excel output and the text export, from the start.
+''' Output: printing and its preview, Excel output and the text export, from the start.
 ''' The printer is CUPS's cups-pdf queue (tests/cups-pdf.sh).
 ''' </summary>
 Public Class OutputTests

@@ -3,7 +3,7 @@ Imports System.Net.Sockets
 Imports SelraLix.NX
 
 ''' <summary>
-''' Issue 9: network (FTP) save at exit and start, simple backup, automatic backup at exit, removable
+''' Network (FTP) save at exit and start, simple backup, automatic backup at exit, removable
 ''' media. The FTP server is pyftpdlib on 127.0.0.1, started and stopped by the test.
 ''' </summary>
 Public Class TransferTests
