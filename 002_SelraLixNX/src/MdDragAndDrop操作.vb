@@ -162,7 +162,7 @@ Module MdDragAndDrop操作
         ElseIf sender Is frmListView.DataGridView1 Then
             If dragDGView Is frmListView.DataGridView1 Then
                 Dim pos As Point = frmListView.DataGridView1.PointToClient(New Point(e.X, e.Y))
-                Dim chkRowIdx As Integer = CType(frmListView.DataGridView1.HitTest(pos.X, pos.Y).RowIndex, Integer)
+                Dim chkRowIdx As Integer = frmListView.DataGridView1.HitTest(pos.X, pos.Y).RowIndex
                 ' The first 10 characters of the column-0 Tag are read as the row's date. A drop
                 ' onto the same date the item came from is refused.
                 If chkRowIdx < 0 OrElse frmListView.DataGridView1.Item(0, chkRowIdx).Tag Is Nothing Then
@@ -183,7 +183,7 @@ Module MdDragAndDrop操作
                 ' ドラッグ元が同じToDoリストの場合
                 '*****************************************
                 Dim pos As Point = Md日時未定Schedule.TodoDGView.PointToClient(New Point(e.X, e.Y))
-                Dim chkRowIdx As Integer = CType(Md日時未定Schedule.TodoDGView.HitTest(pos.X, pos.Y).RowIndex, Integer)
+                Dim chkRowIdx As Integer = Md日時未定Schedule.TodoDGView.HitTest(pos.X, pos.Y).RowIndex
                 ' Inside the to-do list, doDrop2 inserts above the target row. Dropping on the
                 ' item's own row or the row just below it would leave the order unchanged, so both
                 ' are refused.
@@ -249,7 +249,7 @@ Module MdDragAndDrop操作
         doDrop2 = False
         ' The target row is taken from the pointer position at the moment of the drop.
         Dim pos As Point = Md日時未定Schedule.TodoDGView.PointToClient(New Point(e.X, e.Y))
-        Dim chkRowIdx As Integer = CType(Md日時未定Schedule.TodoDGView.HitTest(pos.X, pos.Y).RowIndex, Integer)
+        Dim chkRowIdx As Integer = Md日時未定Schedule.TodoDGView.HitTest(pos.X, pos.Y).RowIndex
         drgAry = Split(dragText, vbTab)                                       ' データをタブ毎に切り分け
         If drgAry(0) = "*" AndAlso chkRowIdx >= 0 Then                                'マークの確認"*"が付いた
             If Not kickTimeMailSending() Then
