@@ -37,7 +37,7 @@ Partial Friend Class frmMDIForm
             xlApp.Range(xlApp.Cells(1, 1), xlApp.Cells(1, 2)).MergeCells = True
             xlApp.Cells(1, 1).Font.Name = "ＭＳ Ｐ明朝"
             xlApp.Cells(1, 1).Font.Size = 9
-            xlApp.Cells(1, 1).VerticalAlignment = -4108
+            xlApp.Cells(1, 1).VerticalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter
             xlApp.Cells(1, 1) = "【　ノートビュー　】"
 
             '項目フォント設定
@@ -53,8 +53,8 @@ Partial Friend Class frmMDIForm
             ' and rows 15-16 take Yobi(6).
             For i = 3 To 15 Step 2
                 xlApp.Range(xlApp.Cells(i, 1), xlApp.Cells(i + 1, 1)).MergeCells = True
-                xlApp.Range(xlApp.Cells(i, 1), xlApp.Cells(i + 1, 1)).VerticalAlignment = -4108
-                xlApp.Range(xlApp.Cells(i, 1), xlApp.Cells(i + 1, 1)).HorizontalAlignment = -4108
+                xlApp.Range(xlApp.Cells(i, 1), xlApp.Cells(i + 1, 1)).VerticalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter
+                xlApp.Range(xlApp.Cells(i, 1), xlApp.Cells(i + 1, 1)).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter
                 xlApp.Cells(i, 1) = Yobi(Int((i - 3) / 2))
                 Select Case Yobi(Int((i - 3) / 2))
                     Case "土"
@@ -74,7 +74,7 @@ Partial Friend Class frmMDIForm
                 ' Days 0-6 go to column 2 and days 7-13 to column 3, each on an odd date row from
                 ' 3 to 15; for example, j = 9 gives column 3, row (9 - 7) * 2 + 3 = 7.
                 k = IIf(j <= 6, j, j - 7) * 2 + 3
-                xlApp.Cells(k, w).HorizontalAlignment = -4108 '中央揃え
+                xlApp.Cells(k, w).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlCenter '中央揃え
                 ' Only the first day and any 1st of a month show the full year/month/day; other
                 ' days show just the day number, so 5 shows as "5".
                 xlApp.Cells(k, w) = IIf(j = 0 Or yyyymmdd(0, j).Day = 1, yyyymmdd(0, j).ToString("yyyy/M/d"), yyyymmdd(0, j).Day.ToString("##"))        '日付年月
@@ -90,8 +90,8 @@ Partial Friend Class frmMDIForm
                 ' The note cell sits directly below that day's date cell.
                 k = IIf(j <= 6, j, j - 7) * 2 + 4
 
-                xlApp.Cells(k, w).HorizontalAlignment = -4131 '左寄せ
-                xlApp.Cells(k, w).VerticalAlignment = -4160 '上詰め
+                xlApp.Cells(k, w).HorizontalAlignment = Microsoft.Office.Interop.Excel.Constants.xlLeft '左寄せ
+                xlApp.Cells(k, w).VerticalAlignment = Microsoft.Office.Interop.Excel.Constants.xlTop '上詰め
                 xlApp.Cells(k, w) = ""
 
                 'メモ
@@ -120,37 +120,37 @@ Partial Friend Class frmMDIForm
 
 
             '罫線設定
-            With xlApp.Range(xlApp.Cells(3, 1), xlApp.Cells(3, 3)).Borders(8) '上の罫線
-                .Weight = -4138     '罫線の太さ
+            With xlApp.Range(xlApp.Cells(3, 1), xlApp.Cells(3, 3)).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop) '上の罫線
+                .Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlMedium     '罫線の太さ
             End With
-            With xlApp.Range(xlApp.Cells(3, 1), xlApp.Cells(16, 1)).Borders(7) '左の罫線
-                .Weight = -4138
+            With xlApp.Range(xlApp.Cells(3, 1), xlApp.Cells(16, 1)).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeLeft) '左の罫線
+                .Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlMedium
             End With
-            With xlApp.Range(xlApp.Cells(3, 3), xlApp.Cells(16, 3)).Borders(10) '右の罫線
-                .Weight = -4138
+            With xlApp.Range(xlApp.Cells(3, 3), xlApp.Cells(16, 3)).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeRight) '右の罫線
+                .Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlMedium
             End With
-            With xlApp.Range(xlApp.Cells(16, 1), xlApp.Cells(16, 3)).Borders(9) '下の罫線
-                .Weight = -4138
+            With xlApp.Range(xlApp.Cells(16, 1), xlApp.Cells(16, 3)).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom) '下の罫線
+                .Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlMedium
             End With
             Dim j2 As Integer
             For j2 = 5 To 15 Step 2
-                With xlApp.Range(xlApp.Cells(j2, 1), xlApp.Cells(j2, 3)).Borders(8) '線の太さ
+                With xlApp.Range(xlApp.Cells(j2, 1), xlApp.Cells(j2, 3)).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop) '線の太さ
                     .Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin
                 End With
             Next
 
 
             With xlApp.Range(xlApp.Cells(3, 1), xlApp.Cells(16, 3))
-                .Borders(11).Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin
+                .Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlInsideVertical).Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin
             End With
 
             With xlApp.Range(xlApp.Cells(3, 1), xlApp.Cells(16, 2)) '内向き罫線1
-                .Borders(11).Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin
+                .Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlInsideVertical).Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin
             End With
 
             With xlApp.Range(xlApp.Cells(3, 2), xlApp.Cells(16, 3)) '内向き罫線2
-                ' -4118 makes the line between the two day columns dotted.
-                .Borders(11).LineStyle = -4118
+                ' The line between the two day columns is dotted.
+                .Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlInsideVertical).LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlDot
             End With
 
             ' AutoFit runs first, so the loop below only sets or raises note-row heights to 60
