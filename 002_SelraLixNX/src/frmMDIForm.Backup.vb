@@ -47,7 +47,7 @@ Partial Class frmMDIForm
                             'USB排出
                             Dim fromCode As Integer = _
                                 Shell("rundll32.exe shell32.dll,Control_RunDLL hotplug.dll", _
-                                    CType(2, AppWinStyle), False, -1)
+                                    AppWinStyle.MinimizedFocus, False, -1)
                         End If
                         ' With UICancelOption.ThrowException, cancelling the copy dialog raises an
                         ' exception, so this point is reached only when the copy completes.
