@@ -112,12 +112,8 @@ Public Class frmMain
 
                 MsgBox("登録したデータはこのソフトを再度起動した時点で反映されます。", MsgBoxStyle.Information)
 
-            Catch xmlEx As System.Xml.XmlException
-                MsgBox("XMLファイルの更新の際エラーが発生しました。" & vbCrLf & vbCrLf & xmlEx.ToString, MsgBoxStyle.Critical)
-            Catch ioEx As System.IO.IOException
-                MsgBox("XMLファイルの更新の際エラーが発生しました。" & vbCrLf & vbCrLf & ioEx.ToString, MsgBoxStyle.Critical)
-            Catch uaEx As System.UnauthorizedAccessException
-                MsgBox("XMLファイルの更新の際エラーが発生しました。" & vbCrLf & vbCrLf & uaEx.ToString, MsgBoxStyle.Critical)
+            Catch ex As Exception When TypeOf ex Is System.Xml.XmlException OrElse TypeOf ex Is System.IO.IOException OrElse TypeOf ex Is System.UnauthorizedAccessException
+                MsgBox("XMLファイルの更新の際エラーが発生しました。" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Critical)
             End Try
 
         End If
@@ -196,19 +192,11 @@ Public Class frmMain
                 xmlDoc.LoadXml(kinenbiXmlData)
                 xmlDoc.Save(kinenbiXmlFile)
 
-            Catch xmlEx As System.Xml.XmlException
-                MsgBox("記念日XMlの初期化の際にエラーが発生しました。" & vbCrLf & xmlEx.ToString, _
+            Catch ex As Exception When TypeOf ex Is System.Xml.XmlException OrElse TypeOf ex Is System.IO.IOException OrElse TypeOf ex Is System.UnauthorizedAccessException
+                MsgBox("記念日XMlの初期化の際にエラーが発生しました。" & vbCrLf & ex.ToString, _
                     MsgBoxStyle.Critical)
 
                 ' On failure xmlDoc stays empty, so later lookups find no anniversaries.
-                Exit Sub
-            Catch ioEx As System.IO.IOException
-                MsgBox("記念日XMlの初期化の際にエラーが発生しました。" & vbCrLf & ioEx.ToString, _
-                    MsgBoxStyle.Critical)
-                Exit Sub
-            Catch uaEx As System.UnauthorizedAccessException
-                MsgBox("記念日XMlの初期化の際にエラーが発生しました。" & vbCrLf & uaEx.ToString, _
-                    MsgBoxStyle.Critical)
                 Exit Sub
             End Try
 
