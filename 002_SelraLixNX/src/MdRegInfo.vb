@@ -20,6 +20,8 @@ Module MdRegInfo
     Public xmlRegNode2 As XmlElement
     Public xmlRegAttr1 As XmlAttribute
     Public xmlRegAttr2 As XmlAttribute
+    ''' <summary>A settings document with its root and no entries.</summary>
+    Private Const EmptyRegInfoXml As String = "<?xml version='1.0' encoding='shift_jis'?><MyPlanNxRegInfoRoot></MyPlanNxRegInfoRoot>"
 
     ''' <summary>RegInfoを初期化する</summary>
     Public Sub RegInfoInitializeSub()
@@ -34,7 +36,7 @@ Module MdRegInfo
             Try
                 ' The new file declares shift_jis to match the Shift_JIS reader used for loading
                 ' below.
-                xmlRegDoc.LoadXml("<?xml version='1.0' encoding='shift_jis'?><MyPlanNxRegInfoRoot></MyPlanNxRegInfoRoot>")
+                xmlRegDoc.LoadXml(EmptyRegInfoXml)
                 xmlRegDoc.Save(RegInfoXmlFile)
             Catch e As XmlException
                 MsgBox("RegInfoXMlファイルの初期化の際にエラーが発生しました。" & vbCrLf & e.ToString, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground)
@@ -44,11 +46,8 @@ Module MdRegInfo
 
         ' RegInfoXMLファイルのロード
         Try
-            Dim strmRdr As StreamReader
-            strmRdr = New StreamReader(RegInfoXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            Using strmRdr
+            Using strmRdr As New StreamReader(RegInfoXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
                 xmlRegDoc.Load(strmRdr)
-                strmRdr.Close()
             End Using
             ' SaveRegInfo appends new entries to this root, so the root must be set before any
             ' save.
@@ -56,7 +55,7 @@ Module MdRegInfo
         Catch e As Exception
             MsgBox("RegInfoXMLファィルが壊れているようです。" & vbCrLf & vbCrLf & e.ToString, MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Critical + MsgBoxStyle.Question)
             xmlRegDoc = New Xml.XmlDocument
-            xmlRegDoc.LoadXml("<?xml version='1.0' encoding='shift_jis'?><MyPlanNxRegInfoRoot></MyPlanNxRegInfoRoot>")
+            xmlRegDoc.LoadXml(EmptyRegInfoXml)
             xmlRegRoot = xmlRegDoc.DocumentElement
         End Try
 

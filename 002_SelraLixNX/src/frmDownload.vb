@@ -250,9 +250,6 @@ Public Class frmDownload
             saveFile.Write(buffer, 0, bytesRead)
         End While
 
-        saveFile.Close()
-        ftpFileStream.Close()
-        ftpFileResponse.Close()
         End Using
         End Using
         End Using

@@ -299,7 +299,6 @@ Partial Friend Class MyApplication
             Try
                 Using xmlSr = New StreamReader(kinenbiXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
                     xmlKiDoc.Load(xmlSr)
-                    xmlSr.Close()
                 End Using
             Catch ex As Exception
                 MsgBox("記念日XMLファィルが壊れているようです。" & vbCrLf & vbCrLf & ex.ToString(), MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground)
@@ -324,7 +323,6 @@ Partial Friend Class MyApplication
         Try
             Using xmlSr = New StreamReader(holidayXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
                 xmlHoDoc.Load(xmlSr)
-                xmlSr.Close()
             End Using
             xmlHoRoot = xmlHoDoc.DocumentElement
         Catch ex As Exception
@@ -352,7 +350,6 @@ Partial Friend Class MyApplication
         Try
             Using xmlSr = New StreamReader(kickTimeXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
                 xmlKtDoc.Load(xmlSr)
-                xmlSr.Close()
             End Using
             xmlKtRoot = xmlKtDoc.DocumentElement
         Catch ex As Exception
