@@ -551,6 +551,12 @@ Public Class KokuminSyukujitsu
                 End If
         End Select
 
+        ' 【国民の休日】敬老の日（月曜日）と秋分の日に挟まれた火曜日
+        If Syukujitsu = "" AndAlso l = 9 AndAlso yyyymmdd.DayOfWeek = System.DayOfWeek.Tuesday _
+            AndAlso New KokuminSyukujitsu(CStr(yyyymmdd.AddDays(-1))).SyukujitsuPro = "敬老の日" _
+            AndAlso New KokuminSyukujitsu(CStr(yyyymmdd.AddDays(1))).SyukujitsuPro = "秋分の日" Then
+            Syukujitsu = "国民の休日"
+        End If
 
     End Sub
 End Class
